@@ -18,6 +18,10 @@ Public Class clsSqlmdl
         ' Attaches the .mdf file at this path to the local SQLEXPRESS instance and logs in as the
         ' Windows account running the program.
         clsDBO.DbConnectionStr = "Data Source=.\SQLEXPRESS;AttachDbFilename=C:\TRACE_PC\MSSQL\TRACE_PC.mdf;Initial Catalog=TRACE_PC;Integrated Security=True"
+        ' TRACE_PC_CONNECTION, when set, replaces the fixed string (a SQL login on another server).
+        If Environment.GetEnvironmentVariable("TRACE_PC_CONNECTION") <> "" Then
+            clsDBO.DbConnectionStr = Environment.GetEnvironmentVariable("TRACE_PC_CONNECTION")
+        End If
         clsDBO.DBMSTyep = 1
     End Sub
 
