@@ -1,0 +1,15 @@
+#!/usr/bin/env bash
+# Builds the program, the stand-ins and the tests, and runs every test with Mono under Xvfb.
+# The tests start the SQL Server stand-in themselves (a free port, a fresh data folder).
+set -euo pipefail
+cd "$(dirname "$0")"
+dotnet build stubs/SqlServer -nologo -v q
+export MONO_IOMAP=all
+if [ -z "${DISPLAY:-}" ]; then
+  Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  xvfb=$!
+  trap 'kill $xvfb' EXIT
+  export DISPLAY=:97
+  sleep 1
+fi
+dotnet test tests -nologo

@@ -1,0 +1,113 @@
+' Test helpers: the SQL Server stand-in started once for the run (fresh data folder, the shipped
+' initial database), the program's root folders, and calls to the forms' private handlers.
+Imports System.Data.SqlClient
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Module TestEnv
+
+    Private server As Process
+    Private port As Integer
+
+    Public ReadOnly RepoRoot As String = FindRepoRoot()
+
+    ''' <summary>The program's root: the parent of the folder holding the running code.</summary>
+    Public ReadOnly Property AppRoot As String
+        Get
+            Return Path.GetFullPath(Path.Combine(Application.StartupPath, "..")) & Path.DirectorySeparatorChar
+        End Get
+    End Property
+
+    Private Function FindRepoRoot() As String
+        Dim dir = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While Not Directory.Exists(Path.Combine(dir.FullName, "stubs"))
+            dir = dir.Parent
+        End While
+        Return dir.FullName
+    End Function
+
+    ''' <summary>Points the program at a stand-in whose TRACE_PC is the shipped, empty database.</summary>
+    Public Sub UseEmptyDatabase()
+        If server Is Nothing OrElse server.HasExited Then StartServer()
+        Environment.SetEnvironmentVariable("TRACE_PC_CONNECTION", ConnectionString("TRACE_PC"))
+        Execute("master", "RESTORE DATABASE TRACE_PC FROM DISK = N'" & InitBackup() & "' WITH REPLACE")
+        For Each folder In {"CSV", "UNKNOWN", "BACKUP"}
+            If Directory.Exists(AppRoot & folder) Then Directory.Delete(AppRoot & folder, True)
+        Next
+    End Sub
+
+    ''' <summary>Points the program at a port where nothing listens.</summary>
+    Public Sub UseNoServer()
+        Environment.SetEnvironmentVariable("TRACE_PC_CONNECTION", "Data Source=127.0.0.1,1;Initial Catalog=TRACE_PC;User ID=sa;Password=x;Connect Timeout=3")
+    End Sub
+
+    Public Function InitBackup() As String
+        Return Path.Combine(RepoRoot, "src", "INITDB", "TRACE_PC_INIT.bak")
+    End Function
+
+    Public Function ConnectionString(db As String) As String
+        Return "Data Source=127.0.0.1," & port & ";Initial Catalog=" & db & ";User ID=sa;Password=standin"
+    End Function
+
+    Public Sub Execute(db As String, sql As String)
+        Using con As New SqlConnection(ConnectionString(db))
+            con.Open()
+            Using cmd As New SqlCommand(sql, con)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Public Function Query(sql As String) As DataTable
+        Dim ds As New DataSet()
+        Using da As New SqlDataAdapter(sql, ConnectionString("TRACE_PC"))
+            da.Fill(ds)
+        End Using
+        Return ds.Tables(0)
+    End Function
+
+    Private Sub StartServer()
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        port = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        Dim dll = Path.Combine(RepoRoot, "stubs", "SqlServer", "bin", "Debug", "net10.0", "SqlServerStandIn.dll")
+        Dim data = Path.Combine(Path.GetTempPath(), "trace-pc-test-" & port)
+        server = Process.Start(New ProcessStartInfo("dotnet", """" & dll & """ " & port & " """ & data & """ TRACE_PC=""" & InitBackup() & """") With {.UseShellExecute = False})
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() If Not server.HasExited Then server.Kill()
+        For i = 1 To 100
+            Try
+                Using c As New TcpClient("127.0.0.1", port)
+                    Return
+                End Using
+            Catch ex As SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        Throw New InvalidOperationException("the SQL Server stand-in did not start")
+    End Sub
+
+    ''' <summary>Calls a form's private handler as its event would.</summary>
+    Public Sub Click(target As Object, handler As String, Optional e As EventArgs = Nothing)
+        Dim m = target.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Try
+            m.Invoke(target, New Object() {target, If(e, EventArgs.Empty)})
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Sub
+
+    ''' <summary>Calls a private method of the program by name.</summary>
+    Public Function CallPrivate(target As Object, name As String, ParamArray args As Object()) As Object
+        Dim m = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Try
+            Return m.Invoke(target, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+End Module
