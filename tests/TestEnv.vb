@@ -90,6 +90,22 @@ Public Module TestEnv
         Throw New InvalidOperationException("the SQL Server stand-in did not start")
     End Sub
 
+    ''' <summary>Copies a file of tests/data to the program's root, as folder\day\name.</summary>
+    Public Function PutCsv(folder As String, day As String, name As String) As String
+        Dim target = Path.Combine(AppRoot, folder, day, name)
+        Directory.CreateDirectory(Path.GetDirectoryName(target))
+        File.Copy(Path.Combine(RepoRoot, "tests", "data", name), target, True)
+        Return target
+    End Function
+
+    ''' <summary>A customer with every field filled.</summary>
+    Public Function NewKokyaku(code As String, name As String, kana As String) As clsDefine.KOKYAKU
+        Return New clsDefine.KOKYAKU With {.sKokyakuNo = code, .sKokyakuName = name, .sKanaName = kana,
+            .sSetti = "東京都", .sSettibi = "2026/01/10", .sYuubin = "100-0001", .sJyuusyo = "千代田区1-1",
+            .sTel1 = "03-0000-0000", .sTel2 = "", .sMail = "a@example.jp", .sPanelMaker = "0001",
+            .sPanelKata = "KATA-1", .sPawakonMaker = "PC", .sTourokubi = "2026/12/15"}
+    End Function
+
     ''' <summary>Calls a form's private handler as its event would.</summary>
     Public Sub Click(target As Object, handler As String, Optional e As EventArgs = Nothing)
         Dim m = target.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
