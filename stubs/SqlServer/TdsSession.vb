@@ -361,7 +361,8 @@ Public Class TdsSession
         End While
         Dim kinds(r.FieldCount - 1) As Char
         For c = 0 To r.FieldCount - 1
-            Dim sample = rows.Select(Function(x) x(c)).FirstOrDefault(Function(v) Not TypeOf v Is DBNull)
+            Dim column = c
+            Dim sample = rows.Select(Function(x) x(column)).FirstOrDefault(Function(v) Not TypeOf v Is DBNull)
             Dim decl = ""
             Try
                 decl = r.GetDataTypeName(c).ToUpperInvariant()
