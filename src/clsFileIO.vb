@@ -37,9 +37,9 @@ Public Class clsFileIO
             ' Searches the whole tree, not just direct children; sDirOut is left unchanged on
             ' failure.
             sWorkDir = Directory.GetDirectories(sDir, sWildCard, SearchOption.AllDirectories)
-            ' Callers cut the entries at sDir's length; where "\" is no separator the runtime
-            ' returns sDir & "/" & name, so the added "/" is taken out again.
-            sWorkDir = Array.ConvertAll(sWorkDir, Function(s) s.Replace(sDir & "/", sDir))
+            ' Callers cut the entries at the length of a sDir that ends in "\"; where "\" is no
+            ' separator the runtime returns sDir & "/" & name, so the added "/" is taken out again.
+            If sDir.EndsWith("\") Then sWorkDir = Array.ConvertAll(sWorkDir, Function(s) s.Replace(sDir & "/", sDir))
             sDirOut = sWorkDir
             bRet = True
 
@@ -172,7 +172,7 @@ Public Class clsFileIO
 
             ' Includes files in every subfolder, not only sDir itself.
             sWorkFile = Directory.GetFiles(sDir, sWildCard, SearchOption.AllDirectories)
-            sWorkFile = Array.ConvertAll(sWorkFile, Function(s) s.Replace(sDir & "/", sDir))
+            If sDir.EndsWith("\") Then sWorkFile = Array.ConvertAll(sWorkFile, Function(s) s.Replace(sDir & "/", sDir))
             sFileOut = sWorkFile
             bRet = True
 
