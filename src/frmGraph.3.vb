@@ -631,9 +631,9 @@ DispHikakuIchiran_EXIT:
         '測定点は種別により表示列を変える
 
         Select Case SelData.sSyubetu
-            ' The measuring point goes to column 7 for AA, VV and AV and to column 8 for P1 and
+            ' The measuring point goes to column 7 for AA, VV and VA and to column 8 for P1 and
             ' P2; other kinds leave both blank because the row was cleared above.
-            Case "AA", "VV", "AV"
+            Case "AA", "VV", "VA"
                 GridSyousai(7, Idx).Value = CsvData.Header2(6)  '測定点
             Case "P1", "P2"
                 GridSyousai(8, Idx).Value = CsvData.Header2(6)  '測定点

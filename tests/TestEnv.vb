@@ -116,6 +116,28 @@ Public Module TestEnv
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Runs action, answering every message box it shows with answer; returns their texts.
+    ''' </summary>
+    Public Function AnsweringMessageBoxes(answer As DialogResult, action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick,
+            Sub()
+                For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToArray()
+                    seen.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
+                    box.DialogResult = answer
+                Next
+            End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+        End Try
+        Return seen
+    End Function
+
     ''' <summary>Calls a private method of the program by name.</summary>
     Public Function CallPrivate(target As Object, name As String, ParamArray args As Object()) As Object
         Dim m = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
