@@ -140,7 +140,7 @@ Public Class frmDataHosyu
                 lblKokyakuCode.Text = dlg.sKokyakuCode
 
                 '参照した顧客情報取得
-                kokyaku.sKokyakuNo = lblKokyakuName.Text
+                kokyaku.sKokyakuNo = lblKokyakuCode.Text
 
                 If Not sql.GetKokyakuInf(kokyaku) Then
                     Call MsgOut(lblMsg, "ERR", "「顧客情報」の取得に失敗しました。")
@@ -876,18 +876,18 @@ Err_End:
                 '現在のデータを一旦バックアップ
                 Dim TmpFullPath As String
                 ' The BACKUP folder holds one safety copy of the current data. An existing folder
-                ' is deleted and recreated, so each restore keeps only the copy from the latest
-                ' run.
+                ' is deleted, then the folder is made, so each restore keeps only the copy from the
+                ' latest run.
                 TmpFullPath = systemPath & "BACKUP"
                 If fio.pfCheckDir(TmpFullPath) Then
                     If Not fio.pfDeleteDir(TmpFullPath) Then
                         Call MsgOut(lblRestoreMsg, "ERR", "バックアップフォルダの削除に失敗しました。")
                         GoTo Err_End
                     End If
-                    If Not fio.pfMakeDir(TmpFullPath) Then
-                        Call MsgOut(lblRestoreMsg, "ERR", "バックアップフォルダの作成に失敗しました。")
-                        GoTo Err_End
-                    End If
+                End If
+                If Not fio.pfMakeDir(TmpFullPath) Then
+                    Call MsgOut(lblRestoreMsg, "ERR", "バックアップフォルダの作成に失敗しました。")
+                    GoTo Err_End
                 End If
 
                 'ＣＳＶフォルダをＢＡＣＫＵＰへ移動

@@ -14,7 +14,7 @@ Public Module TestEnv
 
     Public ReadOnly RepoRoot As String = FindRepoRoot()
 
-    ''' <summary>The program's root: the parent of the folder holding the running code.</summary>
+    ''' <summary>The program's root as it computes it: the parent of the test host's folder.</summary>
     Public ReadOnly Property AppRoot As String
         Get
             Return Path.GetFullPath(Path.Combine(Application.StartupPath, "..")) & Path.DirectorySeparatorChar
@@ -37,6 +37,8 @@ Public Module TestEnv
         For Each folder In {"CSV", "UNKNOWN", "BACKUP"}
             If Directory.Exists(AppRoot & folder) Then Directory.Delete(AppRoot & folder, True)
         Next
+        Directory.CreateDirectory(AppRoot & "INITDB")
+        File.Copy(InitBackup(), AppRoot & "INITDB/TRACE_PC_INIT.bak", True)
     End Sub
 
     ''' <summary>Points the program at a port where nothing listens.</summary>
