@@ -5,6 +5,12 @@ set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build stubs/SqlServer -nologo -v q
 export MONO_IOMAP=all
+# CUPS with its PDF printer for the print test (see README).
+service cups status >/dev/null 2>&1 || service cups start >/dev/null
+if ! lpstat -p PDF >/dev/null 2>&1; then
+  lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
+  lpoptions -d PDF >/dev/null
+fi
 if [ -z "${DISPLAY:-}" ]; then
   Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 &
   xvfb=$!

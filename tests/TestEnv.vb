@@ -119,16 +119,22 @@ Public Module TestEnv
     End Sub
 
     ''' <summary>
-    ''' Runs action, answering every message box it shows with answer; returns their texts.
+    ''' Runs action, answering every message box it shows with answer (and a common dialog with
+    ''' OK); returns their texts.
     ''' </summary>
     Public Function AnsweringMessageBoxes(answer As DialogResult, action As Action) As List(Of String)
         Dim seen As New List(Of String)
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick,
             Sub()
-                For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToArray()
-                    seen.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
-                    box.DialogResult = answer
+                For Each box In Application.OpenForms.Cast(Of Form)().ToArray()
+                    If box.GetType().Name = "MessageBoxForm" Then
+                        seen.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
+                        box.DialogResult = answer
+                    ElseIf box.GetType().Name = "DialogForm" Then ' a common dialog: its OK button
+                        seen.Add(box.Text)
+                        DirectCast(box.AcceptButton, Button).PerformClick()
+                    End If
                 Next
             End Sub
         t.Start()
