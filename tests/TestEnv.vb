@@ -79,7 +79,6 @@ Public Module TestEnv
         Dim dll = Path.Combine(RepoRoot, "stubs", "SqlServer", "bin", "Debug", "net10.0", "SqlServerStandIn.dll")
         Dim data = Path.Combine(Path.GetTempPath(), "trace-pc-test-" & port)
         server = Process.Start(New ProcessStartInfo("dotnet", """" & dll & """ " & port & " """ & data & """ TRACE_PC=""" & InitBackup() & """") With {.UseShellExecute = False})
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() If Not server.HasExited Then server.Kill()
         For i = 1 To 100
             Try
                 Using c As New TcpClient("127.0.0.1", port)

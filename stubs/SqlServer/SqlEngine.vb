@@ -17,6 +17,7 @@ End Class
 Public Class SqlEngine
 
     Private Const ScriptHeader As String = "-- SQL Server stand-in backup"
+    Private Shared ReadOnly GetDate As New Regex("\GGETDATE\s*\(\s*\)", RegexOptions.IgnoreCase)
     Private ReadOnly dataDir As String
 
     Public Sub New(dataDir As String)
@@ -112,10 +113,9 @@ Public Class SqlEngine
                 i += 1
             ElseIf wordStart AndAlso String.Compare(sql, i, "dbo.", 0, 4, StringComparison.OrdinalIgnoreCase) = 0 Then
                 i += 4
-            ElseIf wordStart AndAlso Regex.IsMatch(sql.Substring(i), "^GETDATE\s*\(\s*\)", RegexOptions.IgnoreCase) Then
-                Dim m = Regex.Match(sql.Substring(i), "^GETDATE\s*\(\s*\)", RegexOptions.IgnoreCase)
+            ElseIf wordStart AndAlso GetDate.Match(sql, i).Success Then
                 out.Append("datetime('now','localtime')")
-                i += m.Length
+                i += GetDate.Match(sql, i).Length
             Else
                 out.Append(c)
                 i += 1
