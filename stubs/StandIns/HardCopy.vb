@@ -2,6 +2,7 @@
 ' the active form (or, when told not to, the whole screen) as it stands on screen and prints it
 ' through the PrintDocument it is given, fitted to the page, on the printer chosen there.
 Imports System.Drawing.Printing
+Imports System.Linq
 
 Namespace NonHCopyNet
 
@@ -9,7 +10,9 @@ Namespace NonHCopyNet
 
         Public Sub HardCopy(bActiveWindow As Boolean, pd As PrintDocument)
             Dim area As Rectangle = Screen.PrimaryScreen.Bounds
-            If bActiveWindow AndAlso Form.ActiveForm IsNot Nothing Then area = Form.ActiveForm.Bounds
+            ' Without a window manager no form is active: the form opened last is the one on top.
+            Dim target = If(Form.ActiveForm, Application.OpenForms.Cast(Of Form)().LastOrDefault())
+            If bActiveWindow AndAlso target IsNot Nothing Then area = target.Bounds
             Using bmp As New Bitmap(area.Width, area.Height)
                 Using g = Graphics.FromImage(bmp)
                     g.CopyFromScreen(area.Location, Point.Empty, area.Size)
