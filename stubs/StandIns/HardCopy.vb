@@ -12,7 +12,7 @@ Namespace NonHCopyNet
             Dim area As Rectangle = Screen.PrimaryScreen.Bounds
             ' Without a window manager no form is active: the form opened last is the one on top.
             Dim target = If(Form.ActiveForm, Application.OpenForms.Cast(Of Form)().LastOrDefault())
-            If bActiveWindow AndAlso target IsNot Nothing Then area = target.Bounds
+            If bActiveWindow AndAlso target IsNot Nothing Then area = Rectangle.Intersect(target.Bounds, area)
             Using bmp As New Bitmap(area.Width, area.Height)
                 Using g = Graphics.FromImage(bmp)
                     g.CopyFromScreen(area.Location, Point.Empty, area.Size)
