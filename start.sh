@@ -3,6 +3,8 @@
 # from INITDB/TRACE_PC_INIT.bak on first run), then the program, pointed at it.
 set -euo pipefail
 cd "$(dirname "$0")"
+# Japanese Windows' UI font mapped to IPA Gothic, so the forms keep their designed size (fonts.conf).
+export FONTCONFIG_FILE="$PWD/fonts.conf"
 dotnet build stubs/SqlServer -nologo -v q
 dotnet build src -nologo -v q
 dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServerStandIn.dll 11433 app/sqldata TRACE_PC=app/INITDB/TRACE_PC_INIT.bak &

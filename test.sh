@@ -4,6 +4,8 @@
 # /tmp/trace-pc-test-*), which is stopped and removed here afterwards.
 set -euo pipefail
 cd "$(dirname "$0")"
+# Japanese Windows' UI font mapped to IPA Gothic, so the forms keep their designed size (fonts.conf).
+export FONTCONFIG_FILE="$PWD/fonts.conf"
 dotnet build stubs/SqlServer -nologo -v q
 export MONO_IOMAP=all
 # CUPS with its PDF printer for the print test (see README).
