@@ -20,6 +20,8 @@ Public Class dlgDrive
         ' Combo item i was added from sDrive(i), so the selected index also picks the matching
         ' root path.
         pSetDrive = sDrive(cmbDrive.SelectedIndex)
+        ' Callers append "LIST\"; a Windows drive name ends in "\", a Mono mount point may not.
+        If Not pSetDrive.EndsWith("\") AndAlso Not pSetDrive.EndsWith("/") Then pSetDrive &= "\"
         Me.Close()
     End Sub
 

@@ -49,6 +49,34 @@ Public Class SdCardTests
     End Sub
 
     <Fact>
+    Public Sub DriveDialog_MountPointWithoutSeparator_LeadsToTheCardsListFolder()
+        PutOnCard("20261201", "1000VA01.CSV")
+        Dim mountPoint = card.TrimEnd("/"c) ' as Mono names a mounted card: no separator at the end
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick,
+            Sub()
+                For Each d In Application.OpenForms.OfType(Of dlgDrive)().ToArray()
+                    Dim drives = CType(GetType(dlgDrive).GetField("sDrive", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(d), String())
+                    drives(d.cmbDrive.SelectedIndex) = mountPoint
+                    Click(d, "OK_Button_Click")
+                Next
+            End Sub
+
+        Using f As New frmInputCSV()
+            f.Show()
+            t.Start()
+            Try
+                Click(f, "btnDriveSel_Click")
+            Finally
+                t.Stop()
+            End Try
+            Assert.Equal("", f.lblMsg.Text)
+            Click(f, "btnDisp_Click")
+            Assert.Equal(1, f.GridIchiran.RowCount)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Write_PutsTheCustomersFilesBackOnTheCard()
         Dim sql As New clsSqlmdl
         sql.UpdateKokyaku(NewKokyaku("0001", "山田", "ﾔﾏﾀﾞ"), "")
