@@ -108,6 +108,10 @@ Public Class clsDbAccess
 
         poOLeCon = New OleDbConnection
         poOLeCon.ConnectionString = DbConnectionStr
+        ' A call with nothing queued runs an empty transaction, and no transaction of an earlier
+        ' call is rolled back on failure.
+        If poSQLCol Is Nothing Then poSQLCol = New Collection()
+        poOleTrn = Nothing
         '--コレクションに登録されているすべてのＳＱＬ文を発行する
         Try
             poOLeCon.Open()
@@ -130,11 +134,17 @@ Public Class clsDbAccess
             poOLeCon.Close()
         Catch ex As Exception
             '--エラー発生
-            poOleTrn.Rollback() 'ﾛｰﾙﾊﾞｯｸ()
+            ' There is no transaction when Open or BeginTransaction failed, and a failed Commit
+            ' may leave one that cannot be rolled back; the connection is closed either way.
+            Try
+                If poOleTrn IsNot Nothing Then poOleTrn.Rollback() 'ﾛｰﾙﾊﾞｯｸ()
+            Catch
+            End Try
             poOLeCon.Close()
             LastErrInf = ex.ToString
-            ' lpI still holds the index of the failing statement, so ErrMsg names that statement.
-            ErrMsg = "ＤＢ更新エラー : " & poSQLCol.Item(lpI)
+            ' lpI holds the index of the failing statement, so ErrMsg names that statement; a
+            ' failure at Open, BeginTransaction or Commit (lpI outside the queue) gives the message.
+            ErrMsg = "ＤＢ更新エラー : " & If(lpI >= 1 AndAlso lpI <= poSQLCol.Count, poSQLCol.Item(lpI), ex.Message)
             ExecuteNonQuery = False
         End Try
         ' The queue is emptied after both commit and rollback, so failed statements are not run
@@ -151,6 +161,8 @@ Public Class clsDbAccess
 
         poSCCon = New System.Data.SqlClient.SqlConnection()
         poSCCon.ConnectionString = DbConnectionStr
+        If poSQLCol Is Nothing Then poSQLCol = New Collection()
+        poSCTrn = Nothing
         '--コレクションに登録されているすべてのＳＱＬ文を発行する
         Try
             poSCCon.Open()
@@ -167,10 +179,13 @@ Public Class clsDbAccess
             poSCCon.Close()
         Catch ex As Exception
             '--エラー発生
-            poSCTrn.Rollback() 'ﾛｰﾙﾊﾞｯｸ()
+            Try
+                If poSCTrn IsNot Nothing Then poSCTrn.Rollback() 'ﾛｰﾙﾊﾞｯｸ()
+            Catch
+            End Try
             poSCCon.Close()
             LastErrInf = ex.ToString
-            ErrMsg = "ＤＢ更新エラー : " & poSQLCol.Item(lpI)
+            ErrMsg = "ＤＢ更新エラー : " & If(lpI >= 1 AndAlso lpI <= poSQLCol.Count, poSQLCol.Item(lpI), ex.Message)
             ExecuteNonQuerySC = False
         End Try
         poSQLCol.Clear()
@@ -186,6 +201,7 @@ Public Class clsDbAccess
 
         poSCCon = New System.Data.SqlClient.SqlConnection()
         poSCCon.ConnectionString = DbConnectionStr
+        poSCTrn = Nothing
         Try
             poSCCon.Open()
             poSCTrn = poSCCon.BeginTransaction
@@ -198,7 +214,10 @@ Public Class clsDbAccess
             poSCCon.Close()
         Catch ex As Exception
             '--エラー発生
-            poSCTrn.Rollback() 'ﾛｰﾙﾊﾞｯｸ()
+            Try
+                If poSCTrn IsNot Nothing Then poSCTrn.Rollback() 'ﾛｰﾙﾊﾞｯｸ()
+            Catch
+            End Try
             poSCCon.Close()
             LastErrInf = ex.ToString
             ErrMsg = "ＤＢ更新エラー : " & sSql & " : " & ex.ToString

@@ -147,7 +147,8 @@ Public Class clsFileIO
             subFromList = Directory.GetDirectories(sDirFrom)
             For Each fromSubDir In subFromList
 
-                pfCopyDir(fromSubDir, sDirTo & Path.GetFileName(fromSubDir))
+                ' A subfolder that fails to copy fails the whole copy.
+                If Not pfCopyDir(fromSubDir, sDirTo & Path.GetFileName(fromSubDir)) Then Return False
 
             Next
 
@@ -353,6 +354,8 @@ Public Class clsFileIO
             bRet = True
 
         Catch ex As Exception
+            ' A value that fails to parse leaves the file open unless it is closed here.
+            If MyReader IsNot Nothing Then MyReader.Close()
             MessageBox.Show(ex.Message)
         End Try
 

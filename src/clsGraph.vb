@@ -20,8 +20,8 @@ Public Class clsGraph
     Private Hanrei3_Left As Integer = 845
     Private Hanrei4_Left As Integer = 925
 
-    Private GrpboxTop As Integer = 717
-    Private GrpboxLeft As Integer = 460
+    Private GrpboxTop As Integer = 460
+    Private GrpboxLeft As Integer = 717
     ''' <summary>
     ''' Fills yData from column nIndex of every row and returns its largest value in dMax. The array
     ''' grows one element per row.
@@ -506,17 +506,17 @@ Public Class clsGraph
             dDeltaV = csvData.tData(i).fData(nIndex + 1)
             If (i > 0) Then
                 ' After the first row, the series-resistance term and the knee term are subtracted
-                ' as well, and both are built from the current values the first loop left behind.
-                dKijunI = dDeltaV + dKaihou * (dRsdInfTemp - dPvTemp) - dTyokuretu * (dKijunV - dDeltaI) - dKyokusen * dKijunV * (dRsdInfTemp - dPvTemp)
+                ' as well, both built from the same row's measured and corrected currents.
+                dKijunI = dDeltaV + dKaihou * (dRsdInfTemp - dPvTemp) - dTyokuretu * (yData(i) - csvData.tData(i).fData(nIndex)) - dKyokusen * yData(i) * (dRsdInfTemp - dPvTemp)
             Else
                 '開放ボルテージ
                 dKijunI = dDeltaV + dKaihou * (dRsdInfTemp - dPvTemp)
             End If
 
             'X軸の最小値（電圧）
-            dMin_X = Math.Min(dMin_X, CType(dDeltaV, Double))
+            dMin_X = Math.Min(dMin_X, dKijunI)
             'X軸の最大値（電圧）
-            dMax_X = Math.Max(dMax_X, CType(dDeltaV, Double))
+            dMax_X = Math.Max(dMax_X, dKijunI)
 
             ReDim Preserve xData(i)
             xData(i) = dKijunI
@@ -1182,10 +1182,10 @@ Ok_Exit:
         frmGra.lblSaidaiHiritu.Text = getHiritu(csvData)
 
         '基準特性
-        If GraPara_P1.iKiso = 1 Then
+        If GraPara_P1.iIV = 1 And GraPara_P1.iKiso = 1 Then
 
-            ' The GaKijyun arrays are filled only when the corrected curves were drawn, and that
-            ' is the same iKiso flag that guards this block.
+            ' The GaKijyun arrays are filled only when the corrected curves were drawn, under the
+            ' same iIV and iKiso flags that guard this block.
             If GraPara_P1.iST1 = 1 Then
                 getMaxPowerInfo(csvData, 0, nIndex, stkijun)
                 ' The reference Isc is the corrected current at the last row, Voc is the corrected
@@ -1285,11 +1285,11 @@ Ok_Exit:
         If GraPara_P1.iKihon = 0 And GraPara_P1.iKiso = 1 Then
             frmGra.grpKihonData.Visible = False
             frmGra.grpKijunData.Top = GrpboxTop
-            frmGra.grpKijunData.Top = GrpboxLeft
+            frmGra.grpKijunData.Left = GrpboxLeft
             frmGra.grpKijunData.Visible = True
         Else
             frmGra.grpKihonData.Top = GrpboxTop
-            frmGra.grpKihonData.Top = GrpboxLeft
+            frmGra.grpKihonData.Left = GrpboxLeft
             frmGra.grpKihonData.Visible = True
             frmGra.grpKijunData.Visible = False
         End If

@@ -1275,7 +1275,8 @@ Err_Exit:
         ' The INNER JOIN drops any measurement row whose customer no longer exists in M_顧客情報.
         SqlStr = SqlStr & "INNER JOIN dbo.M_顧客情報 "
         SqlStr = SqlStr & "ON T_計測管理.顧客番号 = M_顧客情報.顧客番号 "
-        SqlStr = SqlStr & "WHERE " & SqlWhere
+        ' With neither a code nor a date there is no condition, and every measurement is returned.
+        If SqlWhere <> "" Then SqlStr = SqlStr & "WHERE " & SqlWhere
 
         If clsDBO.GetDataSet(SqlStr, dsResult, "DataSetTable") Then
 

@@ -62,11 +62,16 @@ Public Class dlgDrive
                 sDrive(iCnt) = drive.Name
                 ' The volume label can be read only from a ready drive, so others show "Not
                 ' Ready".
-                If drive.IsReady = True Then
-                    sName(iCnt) = drive.VolumeLabel
-                Else
+                ' A drive whose label cannot be read is listed as not ready, and the loop goes on.
+                Try
+                    If drive.IsReady = True Then
+                        sName(iCnt) = drive.VolumeLabel
+                    Else
+                        sName(iCnt) = "Not Ready"
+                    End If
+                Catch ex As Exception
                     sName(iCnt) = "Not Ready"
-                End If
+                End Try
 
                 cmbDrive.Items.Add(sDrive(iCnt) & " : " & sName(iCnt))
                 iCnt += 1
@@ -75,8 +80,8 @@ Public Class dlgDrive
         Catch ex As Exception
         End Try
 
+        cmbDrive.EndUpdate()                                                'コンボボックス書き込み終了
         If (iCnt > 0) Then
-            cmbDrive.EndUpdate()                                            'コンボボックス書き込み終了
             ' Preselect the last drive listed.
             cmbDrive.SelectedIndex = iCnt - 1
         End If

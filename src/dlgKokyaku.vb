@@ -143,6 +143,9 @@ Public Class dlgKokyaku
         If objSqlmdl.GetKokyakuName(idx, sArrLst) Then
             'リストを設定
             setListItem(objLst, sArrLst)
+        Else
+            ' sArrLst is now empty, so the tab's old rows are cleared with it.
+            objLst.Items.Clear()
         End If
 
         objLst = Nothing

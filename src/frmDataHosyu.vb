@@ -150,6 +150,7 @@ Public Class frmDataHosyu
         End If
         Call MsgOut(lblMsg, "INFO", "「一覧表示」 をクリックして下さい。")
 
+        dlg.Dispose()
         dlg = Nothing
 
     End Sub
@@ -179,6 +180,7 @@ Public Class frmDataHosyu
             End If
         End If
 
+        dlg.Dispose()
         dlg = Nothing
 
         Call MsgOut(lblMsg, "INFO", "「一覧表示」 をクリックして下さい。")
@@ -548,6 +550,7 @@ End_Proc:
                 '計測管理
                 If Not sql.DeleteKeisokuKanri(KokyakuCode, sDirName, sFileName) Then
                     ErrMsg = "計測管理の削除に失敗しました。 >" & KokyakuCode & "," & sDirName & "," & sFileName
+                    Call MsgOut(lblMsg, "ERR", ErrMsg)
                     GoTo Err_End
                 End If
 
@@ -962,24 +965,24 @@ Err_End:
                     ' saved backup folder and srcPath is the live CSV folder that receives the
                     ' copy.
                     If Not fio.pfCopyDir(destPath, srcPath) Then
-                        Call MsgOut(lblBackupMsg, "ERR", "ＣＳＶデータの保存に失敗しました。")
+                        Call MsgOut(lblRestoreMsg, "ERR", "ＣＳＶデータの保存に失敗しました。")
                         GoTo Err_End
                     End If
 
                     srcPath = systemPath & "UNKNOWN"
                     destPath = lblRestoreFile.Text.Trim.Substring(0, lblRestoreFile.Text.Trim.Length - 4) & "_UNKNOWN"
                     If Not fio.pfCopyDir(destPath, srcPath) Then
-                        Call MsgOut(lblBackupMsg, "ERR", "ＣＳＶデータの保存に失敗しました。")
+                        Call MsgOut(lblRestoreMsg, "ERR", "ＣＳＶデータの保存に失敗しました。")
                         GoTo Err_End
                     End If
                 Else
                     'データベースより復元
                     If Not FukugenCSV(systemPath & "CSV\", ErrMsg) Then
-                        Call MsgOut(lblBackupMsg, "ERR", "測定データの展開に失敗しました。" & ErrMsg)
+                        Call MsgOut(lblRestoreMsg, "ERR", "測定データの展開に失敗しました。" & ErrMsg)
                         GoTo Err_End
                     End If
                     If Not fio.pfMakeDir(systemPath & "UNKNOWN") Then
-                        Call MsgOut(lblBackupMsg, "ERR", "未登録フォルダの作成に失敗しました。")
+                        Call MsgOut(lblRestoreMsg, "ERR", "未登録フォルダの作成に失敗しました。")
                         GoTo Err_End
                     End If
                 End If
@@ -987,20 +990,20 @@ Err_End:
             Else
                 'ＣＳＶフォルダ
                 If Not fio.pfDeleteDir(systemPath & "CSV\") Then
-                    Call MsgOut(lblBackupMsg, "ERR", "ＣＳＶフォルダの削除に失敗しました。")
+                    Call MsgOut(lblRestoreMsg, "ERR", "ＣＳＶフォルダの削除に失敗しました。")
                     GoTo Err_End
                 End If
                 If Not fio.pfMakeDir(systemPath & "CSV\") Then
-                    Call MsgOut(lblBackupMsg, "ERR", "ＣＳＶフォルダの作成に失敗しました。")
+                    Call MsgOut(lblRestoreMsg, "ERR", "ＣＳＶフォルダの作成に失敗しました。")
                     GoTo Err_End
                 End If
                 'ＵＮＫＮＯＷＮフォルダ
                 If Not fio.pfDeleteDir(systemPath & "UNKNOWN") Then
-                    Call MsgOut(lblBackupMsg, "ERR", "未登録フォルダの削除に失敗しました。")
+                    Call MsgOut(lblRestoreMsg, "ERR", "未登録フォルダの削除に失敗しました。")
                     GoTo Err_End
                 End If
                 If Not fio.pfMakeDir(systemPath & "UNKNOWN") Then
-                    Call MsgOut(lblBackupMsg, "ERR", "未登録フォルダの作成に失敗しました。")
+                    Call MsgOut(lblRestoreMsg, "ERR", "未登録フォルダの作成に失敗しました。")
                     GoTo Err_End
                 End If
             End If
@@ -1039,7 +1042,7 @@ Err_End:
 
         FukugenCSV = False
 
-        Call MsgOut(lblBackupMsg, "INFO", "測定データを展開中です。　しばらくお待ちください。　・・・　")
+        Call MsgOut(lblRestoreMsg, "INFO", "測定データを展開中です。　しばらくお待ちください。　・・・　")
         ' DoEvents lets the label repaint before the call blocks. It also processes clicks, which
         ' is why the start buttons are disabled before these functions run.
         System.Windows.Forms.Application.DoEvents()

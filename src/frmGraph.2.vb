@@ -184,6 +184,7 @@ Partial Public Class frmGraph
                 Call DispKihonIchiran()
             End If
         End If
+        dlg.Dispose()
         dlg = Nothing
 
         '案内メッセージ表示
@@ -228,6 +229,7 @@ Partial Public Class frmGraph
             End If
         End If
 
+        dlg.Dispose()
         dlg = Nothing
 
         '案内メッセージ表示

@@ -329,6 +329,19 @@ Partial Public Class frmGraph
 
                     If tSelectHikaku.sSyubetu = "" Then
 
+                        ' Without comparison data the base curve still needs the panel
+                        ' information, as when comparison is off.
+                        If GraPara_P1.iKiso = 1 Then
+                            If tSelectKihon.sKatasiki.Trim() = "" Then
+                                MsgOut(lblMsg, "ERR", "「パネル型式」が未登録の為、グラフを表示できません。")
+                                Exit Sub
+                            End If
+                            If Not cSqlmdl.GetPanelInfKatasiki(tSelectKihon.sKatasiki, PanelInf) Then
+                                MsgOut(lblMsg, "ERR", "パネル情報の取得に失敗しました。")
+                                Exit Sub
+                            End If
+                        End If
+
                         If cGrpDisp.GraphDisp_P1(CChart, GraPara_P1, PanelInf, MinMax, csvKihon, False) = False Then
 
                         End If

@@ -86,6 +86,7 @@ Public Class frmInputCSV
             Exit Sub
         End If
 
+        newfrm.Dispose()
         newfrm = Nothing
 
         cFile = Nothing

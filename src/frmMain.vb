@@ -44,6 +44,7 @@ Public Class frmMain
         ' ShowDialog blocks until the screen closes, so only one screen runs from the menu at a
         ' time.
         frmInpCsv.ShowDialog()
+        frmInpCsv.Dispose()
         frmInpCsv = Nothing
 
     End Sub
@@ -53,6 +54,7 @@ Public Class frmMain
 
         frmOutCSV.StartPosition = FormStartPosition.CenterParent
         frmOutCSV.ShowDialog()
+        frmOutCSV.Dispose()
         frmOutCSV = Nothing
     End Sub
 
@@ -61,6 +63,7 @@ Public Class frmMain
 
         frmMaintenance.StartPosition = FormStartPosition.CenterParent
         frmMaintenance.ShowDialog()
+        frmMaintenance.Dispose()
         frmMaintenance = Nothing
     End Sub
 
@@ -69,6 +72,7 @@ Public Class frmMain
 
         frmGraph.StartPosition = FormStartPosition.CenterParent
         frmGraph.ShowDialog()
+        frmGraph.Dispose()
         frmGraph = Nothing
     End Sub
 
@@ -77,6 +81,7 @@ Public Class frmMain
 
         frmWariate1.StartPosition = FormStartPosition.CenterParent
         frmWariate1.ShowDialog()
+        frmWariate1.Dispose()
         frmWariate1 = Nothing
     End Sub
 
@@ -85,6 +90,7 @@ Public Class frmMain
 
         frmDataHosyu.StartPosition = FormStartPosition.CenterParent
         frmDataHosyu.ShowDialog()
+        frmDataHosyu.Dispose()
         frmDataHosyu = Nothing
     End Sub
 

@@ -23,12 +23,13 @@ Public Class frmMaintenance
     '==========================================================================================
     Private tblKokyaku As KOKYAKU = New KOKYAKU
     ''' <summary>
-    ''' Both type handlers (customer tab and panel tab) overwrite this array and tblPanelCnt. Item i
-    ''' of the type combo that was just filled matches tblPanel(i), and tblPanelCnt is the number of
-    ''' rows loaded.
+    ''' The customer tab's types: item i of cmbKatasiki matches tblPanel(i), and tblPanelCnt is the
+    ''' number of rows loaded. The panel tab keeps its own in tblPanelKata and tblPanelKataCnt.
     ''' </summary>
     Private tblPanel() As PANEL
     Private tblPanelCnt As Integer
+    Private tblPanelKata() As PANEL
+    Private tblPanelKataCnt As Integer
     ''' <summary>
     ''' Each entry is a "code,name" string, and entry i matches item i of whichever maker combo or
     ''' list was filled last. Every loader is preceded by Clear, and all of them load the same full
@@ -182,6 +183,7 @@ Public Class frmMaintenance
                 End If
             End If
         End If
+        dlgCust.Dispose()
         dlgCust = Nothing
 
     End Sub
@@ -296,7 +298,7 @@ Public Class frmMaintenance
 
         '   直接入力された場合は、処理を行わない
         idx = cmbKatasiki.SelectedIndex
-        If idx > tblPanelCnt Then
+        If idx < 0 Or idx > tblPanelCnt Then
             Exit Sub
         End If
 
@@ -304,13 +306,13 @@ Public Class frmMaintenance
         If tblPanel(idx).fTanraku >= 0 Then
             txtTanrakuKok.Text = CStr(tblPanel(idx).fTanraku)
         End If
-        If tblPanel(idx).fTanraku >= 0 Then
+        If tblPanel(idx).fKaihou >= 0 Then
             txtKaihouKok.Text = CStr(tblPanel(idx).fKaihou)
         End If
-        If tblPanel(idx).fTanraku >= 0 Then
+        If tblPanel(idx).fTyokuretu >= 0 Then
             txtTyokuretuKok.Text = CStr(tblPanel(idx).fTyokuretu)
         End If
-        If tblPanel(idx).fTanraku >= 0 Then
+        If tblPanel(idx).fKyokusen >= 0 Then
             txtKyokusenKok.Text = CStr(tblPanel(idx).fKyokusen)
         End If
 
@@ -387,6 +389,7 @@ Public Class frmMaintenance
                 '   更新処理
                 If objSql.UpdateKokyaku(tblKokyaku, sErrMsg) = False Then
                     '   エラー
+                    Call MsgOut(lblMsgKok, "ERR", If(sErrMsg <> "", sErrMsg, objSql.ErrMsg))
                     Exit Sub
                 End If
 
@@ -680,7 +683,7 @@ Public Class frmMaintenance
         Dim objSql As New clsSqlmdl
         Dim fChk As Single
         ' This local PANEL shadows the form's tblPanel array. Only this single record is sent to
-        ' the database. The array is refreshed afterwards through
+        ' the database. The panel tab's tblPanelKata is refreshed afterwards through
         ' cmbPanelMakerName_SelectedIndexChanged.
         Dim tblPanel As New PANEL
 
@@ -802,6 +805,8 @@ Public Class frmMaintenance
                     '       更新OK
                 Else
                     '       更新NG
+                    Call MsgOut(lblMsgPnl, "ERR", If(sErrMsg <> "", sErrMsg, objSql.ErrMsg))
+                    Exit Sub
                 End If
 
             Case "型式メーカー変更"                                                   '--  型式メーカー変更
@@ -863,7 +868,10 @@ Public Class frmMaintenance
                     Else
                         '   変更処理失敗
                         Call MsgOut(lblMsgPnl, "ERR", "パネル型式 ： " & sPanelKatasiki & " のパネルメーカー名称変更に失敗しました。")
+                        Exit Sub
                     End If
+                Else
+                    Exit Sub
                 End If
 
             Case "型式削除"                                                   '--  型式削除
@@ -880,7 +888,10 @@ Public Class frmMaintenance
                         Else
                             '   削除処理失敗
                             Call MsgOut(lblMsgPnl, "ERR", "パネル型式 ： " & txtPanelKatasikiCode.Text.Trim & " の削除に失敗しました。")
+                            Exit Sub
                         End If
+                    Else
+                        Exit Sub
                     End If
                 End If
 
@@ -1376,7 +1387,7 @@ Public Class frmMaintenance
             Exit Sub
         End If
 
-        ReDim tblPanel(0)
+        ReDim tblPanelKata(0)
 
         '   選択されたパネルメーカーの型式一覧をセット
         If cmbPanelMakerName.SelectedIndex >= 0 Then
@@ -1384,10 +1395,10 @@ Public Class frmMaintenance
             sPnlMaker = sPanelMakerCode(0)
 
             '   テーブル読み込み
-            If objSql.GetPanelInf(sPnlMaker, tblPanel, tblPanelCnt) Then
+            If objSql.GetPanelInf(sPnlMaker, tblPanelKata, tblPanelKataCnt) Then
                 '   型式一覧ロード
-                For i = 0 To tblPanelCnt - 1
-                    cmbPanelKatasiki.Items.Add(tblPanel(i).sPanelKata)
+                For i = 0 To tblPanelKataCnt - 1
+                    cmbPanelKatasiki.Items.Add(tblPanelKata(i).sPanelKata)
                 Next
 
             Else
@@ -1429,21 +1440,21 @@ Public Class frmMaintenance
         txtPanelKatasikiCode.Text = cmbPanelKatasiki.Text
 
         '   パネル型式の詳細情報をセット
-        If idx > tblPanelCnt Then
+        If idx < 0 Or idx > tblPanelKataCnt Then
             Exit Sub
         End If
 
-        If tblPanel(idx).fTanraku >= 0 Then
-            txtTanraku.Text = CStr(tblPanel(idx).fTanraku)
+        If tblPanelKata(idx).fTanraku >= 0 Then
+            txtTanraku.Text = CStr(tblPanelKata(idx).fTanraku)
         End If
-        If tblPanel(idx).fTanraku >= 0 Then
-            txtKaihou.Text = CStr(tblPanel(idx).fKaihou)
+        If tblPanelKata(idx).fKaihou >= 0 Then
+            txtKaihou.Text = CStr(tblPanelKata(idx).fKaihou)
         End If
-        If tblPanel(idx).fTanraku >= 0 Then
-            txtTyokuretu.Text = CStr(tblPanel(idx).fTyokuretu)
+        If tblPanelKata(idx).fTyokuretu >= 0 Then
+            txtTyokuretu.Text = CStr(tblPanelKata(idx).fTyokuretu)
         End If
-        If tblPanel(idx).fTanraku >= 0 Then
-            txtKyokusen.Text = CStr(tblPanel(idx).fKyokusen)
+        If tblPanelKata(idx).fKyokusen >= 0 Then
+            txtKyokusen.Text = CStr(tblPanelKata(idx).fKyokusen)
         End If
 
     End Sub

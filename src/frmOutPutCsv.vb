@@ -71,6 +71,7 @@ Public Class frmOutPutCsv
             End If
         End If
 
+        frmKokyaku.Dispose()
         frmKokyaku = Nothing
     End Sub
 
@@ -210,6 +211,7 @@ Exit_Sub:
         Call MsgOut(Me.lblMsg, "INFO", "「測定データ書込」 をクリックして下さい。")
 
 Exit_Sub:
+        frmDrive.Dispose()
         frmDrive = Nothing
         Fio = Nothing
     End Sub
@@ -222,6 +224,7 @@ Exit_Sub:
         Dim iRow As Integer
         Dim sCsvPath As String
         Dim sSDCardPath As String
+        Dim iCnt As Integer = 0
 
         sErrMsg = ""
         Me.Cursor = Cursors.WaitCursor
@@ -240,6 +243,7 @@ Exit_Sub:
         sSDCardPath = txtCardPas.Text & "LIST\"
         For iRow = 0 To Me.GridIchiran.RowCount - 1
             If CObj(Me.GridIchiran.Item(1, iRow).Value) = True Then
+                iCnt += 1
                 sDate = CStr(Me.GridIchiran.Item(2, iRow).Value)
                 sFileName = CStr(Me.GridIchiran.Item(3, iRow).Value)
 
@@ -251,8 +255,11 @@ Exit_Sub:
                 End If
             End If
         Next
-        ' The button is disabled even when no row was ticked, because the loop then copies nothing
-        ' and still reaches this line.
+        ' With no row ticked nothing was written, and the button stays enabled.
+        If iCnt = 0 Then
+            Call MsgOut(Me.lblMsg, "ERR", "何も選択されていません。")
+            GoTo Exit_Sub
+        End If
         Me.btnOutputCSV.Enabled = False
         MsgOut(lblMsg, "INFO", "測定データの書込が完了しました。")
 

@@ -108,7 +108,8 @@ Public Class frmWariate
             Call DispKaijyoIchiran()
         End If
 
-        Call MsgOut(lblMsg, "INFO", "「測定データ一覧」・「選択」 をチェックし、「顧客割当」・「割当解除」 をクリックして下さい。")
+        ' A list that failed keeps its error message in place of the instruction.
+        If lblMsg.Text = "" Then Call MsgOut(lblMsg, "INFO", "「測定データ一覧」・「選択」 をチェックし、「顧客割当」・「割当解除」 をクリックして下さい。")
         Me.Cursor = Cursors.Default
     End Sub
     ''' <summary>
@@ -193,10 +194,11 @@ Public Class frmWariate
                 End If
             End If
         End If
-END_PROC:
         '--- メッセージ
         Call MsgOut(lblMsg, "INFO", "「一覧表示」 をクリックして下さい。")
+END_PROC:
 
+        dlg.Dispose()
         dlg = Nothing
     End Sub
     ''' <summary>
@@ -649,12 +651,6 @@ END_PROC:
 
         bRtnCode = False
 
-        '--- 計測管理のデータ変更
-        If objSql.DeleteKeisokuKanri(Me.txtKNo.Text, sDate, sFileName) = False Then
-            sErrMsg = "計測管理の削除に失敗しました。 >" & txtKNo.Text & "," & sDate & "," & sFileName
-            GoTo END_PROC
-        End If
-
         '--- ファイルコピー
         sCopyOrg = sCsvPath & sDate & "\" & sFileName
         sCopyDesc = sUnkouwPath & "\" & sDate & "\" & sFileName
@@ -684,6 +680,14 @@ END_PROC:
         Else
             sErrMsg = "保存データが存在しません。 >" & sFileName
             GoTo END_PROC
+        End If
+
+        '--- 計測管理のデータ変更
+        ' The record is deleted only once the copy is in the unassigned folder, so a failed copy
+        ' leaves the measurement assigned.
+        If bRtnCode AndAlso objSql.DeleteKeisokuKanri(Me.txtKNo.Text, sDate, sFileName) = False Then
+            sErrMsg = "計測管理の削除に失敗しました。 >" & txtKNo.Text & "," & sDate & "," & sFileName
+            bRtnCode = False
         End If
 
 END_PROC:
