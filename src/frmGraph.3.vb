@@ -367,8 +367,9 @@ DispHikakuIchiran_EXIT:
         MsgOut(lblMsg, "INFO", "")
 
         ' The row comes from the current cell, not from e, so a double-click on the header acts on
-        ' whichever row is current; an empty list has no current cell and nothing is selected.
-        Dim nRow As Integer = If(GridKihon.CurrentCell Is Nothing, -1, GridKihon.CurrentCell.RowIndex)
+        ' whichever row is current. An empty list has no current cell, and nothing is done.
+        If GridKihon.CurrentCell Is Nothing Then Exit Sub
+        Dim nRow As Integer = GridKihon.CurrentCell.RowIndex
         If nRow >= 0 Then
             ' These column indexes must match the cell order written in DispKihonIchiran and
             ' DispHikakuIchiran: 1 name, 4 code, 5 date, 6 file name, 7 kind, 8 model, 9 panel
@@ -490,7 +491,8 @@ DispHikakuIchiran_EXIT:
         Dim sPath As String
         Dim nRow As Integer
 
-        nRow = If(GridHikaku.CurrentCell Is Nothing, -1, GridHikaku.CurrentCell.RowIndex)
+        If GridHikaku.CurrentCell Is Nothing Then Exit Sub
+        nRow = GridHikaku.CurrentCell.RowIndex
         If nRow >= 0 Then
             tSelectHikaku.sKokyakuName = GridHikaku(1, nRow).Value
             tSelectHikaku.sKokyakuCode = GridHikaku(4, nRow).Value

@@ -74,10 +74,12 @@ Public Class frmInputCSV
                 txtInputPas.Text = getDrive & "LIST\"
             Else
                 MsgOut(lblMsg, "ERR", "ドライブ未選択")
+                newfrm.Dispose()
                 Exit Sub
             End If
 
         End If
+        newfrm.Dispose()
 
 
         'ルート有無チェック
@@ -86,7 +88,6 @@ Public Class frmInputCSV
             Exit Sub
         End If
 
-        newfrm.Dispose()
         newfrm = Nothing
 
         cFile = Nothing

@@ -44,6 +44,8 @@ Public Class DataHosyuTests
     Public Sub DeletingARegisteredMeasurement_LeavesNeitherRowNorFile()
         Using f As New frmDataHosyu()
             f.Show()
+            Assert.True(ClosingTheFormItOpens(Sub() Click(f, "btnKokyakuShow_Click")).IsDisposed)
+            Assert.True(ClosingTheFormItOpens(Sub() Click(f, "btnSokuteiShow_Click")).IsDisposed)
             f.lblKokyakuCode.Text = "0001"
             Click(f, "btnDisp_Click")
             Assert.Equal(1, f.GridIchiran.RowCount)
@@ -106,6 +108,19 @@ Public Class DataHosyuTests
         Assert.Equal(0, Query("SELECT * FROM T_計測管理").Rows.Count)
         Assert.Empty(Directory.GetFileSystemEntries(Path.Combine(AppRoot, "CSV")))
         Assert.Empty(Directory.GetFileSystemEntries(Path.Combine(AppRoot, "UNKNOWN")))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteThatFailsInTheDatabase_ShowsItsMessage()
+        Using f As New frmDataHosyu()
+            f.Show()
+            f.lblKokyakuCode.Text = "0001"
+            Click(f, "btnDisp_Click")
+            Click(f, "btnAllSelect_Click")
+            Execute("TRACE_PC", "DROP TABLE T_計測管理")
+            AnsweringMessageBoxes(DialogResult.Yes, Sub() Click(f, "btnDelete_Click"))
+            Assert.Equal("計測管理の削除に失敗しました。 >0001,20261201,1000VA01.CSV", f.lblMsg.Text)
+        End Using
     End Sub
 
     <Fact>

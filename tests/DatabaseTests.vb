@@ -63,6 +63,11 @@ Public Class DatabaseTests
         Assert.True(sql.MakeKeisokuKanriData("0001", "20261202", "1100P101.CSV"))
         Dim row = Query("SELECT 種別, 計測日 FROM T_計測管理").Rows(0)
         Assert.Equal("P1", row("種別"))
+        ' With neither a customer nor a date, every measurement is listed.
+        sql.UpdateKokyaku(NewKokyaku("0001", "山田", "ﾔﾏﾀﾞ"), "")
+        Dim all(0) As clsDefine.KEISOKU
+        Assert.True(sql.GetKeisokuKanriSyousai("", "", all))
+        Assert.Equal("1100P101.CSV", all(0).sFileName)
 
         Directory.Delete(AppRoot & "CSV", True)
         Dim err As String = ""
@@ -80,6 +85,17 @@ Public Class DatabaseTests
         Dim code As String = ""
         Assert.False(sql.GetKokyakuMaxCode(code))
         Assert.StartsWith("ＤＢ接続時エラー発生", sql.ErrMsg)
+
+        ' An empty queue is an empty transaction; with the server down every call returns False.
+        Dim db As New clsDbAccess With {.DBMSTyep = "1", .DbConnectionStr = ConnectionString("TRACE_PC")}
+        Assert.True(db.ExecuteNonQuerySC())
+        UseNoServer()
+        Dim down As New clsSqlmdl
+        Assert.False(down.DeleteKokyakuInf("0001"))
+        Assert.StartsWith("ＤＢ更新エラー : DELETE FROM  M_顧客情報", down.ErrMsg)
+        db.DbConnectionStr = Environment.GetEnvironmentVariable("TRACE_PC_CONNECTION")
+        Assert.False(db.ExecuteNonQuerySC())
+        Assert.False(db.ErrLog(db.DbConnectionStr, "1", "x"))
     End Sub
 
 End Class

@@ -71,6 +71,11 @@ Public Class GraphTests
             Assert.Equal(8, Series(f, 0).Count)
             Assert.Equal("80", f.lblSaidaiHiritu.Text)
             Assert.Equal("226.4", f.lblST1Pm.Text)
+            ' ST1's reference curve: row 1's voltage is corrected with row 1's own currents, and
+            ' the X axis reaches the largest corrected voltage.
+            Dim kiso = Series(f, 0)(4)
+            Assert.Equal(55.119, kiso.X.Values(1), 2)
+            Assert.True(f.CChart.ChartArea.AxisX.Max >= kiso.X.Values.Max())
         End Using
     End Sub
 
@@ -84,6 +89,30 @@ Public Class GraphTests
             DoubleClick(f.GridHikaku, "1200P102.CSV", f, "GridHikaku_CellDoubleClick")
             Assert.True(Series(f, 0).Count > before)
             Assert.Contains(Series(f, 0), Function(ds) ds.LineStyle.Pattern = 2)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ComparisonOnWithoutSecondMeasurement_ReferenceCurveUsesThePanelsCoefficients()
+        Using f = OpenCustomer()
+            f.chkHikaku.Checked = True
+            DoubleClick(f.GridKihon, "1100P101.CSV", f, "GridKihon_CellDoubleClick")
+            f.chkKisoTokusei.Checked = True
+            Click(f, "btnGraphDisp_Click")
+            ' Voc 40.0 V at 30 °C with KATA-1's 0.3 V/°C gives 38.5 V at 25 °C.
+            Assert.Equal("38.5", f.lblST1Voc_KJ.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmptyScreen_HeaderDoubleClicksSelectNothingAndClosedDialogsAreReleased()
+        Using f As New frmGraph()
+            f.Show()
+            Click(f, "GridKihon_CellDoubleClick", New DataGridViewCellEventArgs(-1, -1))
+            Click(f, "GridHikaku_CellDoubleClick", New DataGridViewCellEventArgs(-1, -1))
+            Assert.Empty(Series(f, 0))
+            Assert.True(ClosingTheFormItOpens(Sub() Click(f, "btnKokyakuShow_Click")).IsDisposed)
+            Assert.True(ClosingTheFormItOpens(Sub() Click(f, "btnKeisokuShow_Click")).IsDisposed)
         End Using
     End Sub
 

@@ -30,6 +30,7 @@ Public Class MaintenanceTests
         sql.UpdateKokyaku(NewKokyaku("0007", "既存", "ｷｿﾝ"), "")
         Using f As New frmMaintenance()
             f.Show()
+            Assert.True(ClosingTheFormItOpens(Sub() Click(f, "btnKokyaku_Click")).IsDisposed)
             Assert.Equal("0008", NewCustomerOnScreen(f))
             Assert.Equal(Today.ToString("yyyy/MM/dd"), f.txtTourokubi.Text)
             f.cmbMaker.SelectedIndex = 1
@@ -130,6 +131,55 @@ Public Class MaintenanceTests
         Assert.Equal("0002", p.sPanelMaker)
         Assert.True(sql.DeletePanelInf("KATA-1"))
         Assert.Equal(0, Query("SELECT * FROM M_パネル情報").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub EachTab_ShowsItsOwnMakersTypeWithEveryCoefficientThatIsSet()
+        TwoMakersWithModels()
+        sql.UpdatePanelKatasiki(New clsDefine.PANEL With {.sPanelKata = "KATA-3", .sPanelMaker = "0001", .fTanraku = -0.1, .fKaihou = 0.2, .fTyokuretu = 0.3, .fKyokusen = 0.9}, "")
+        Using f As New frmMaintenance()
+            f.Show()
+            NewCustomerOnScreen(f)
+            f.cmbMaker.SelectedIndex = 0
+            Click(f, "btnPanelIchiran_Click")
+            f.cmbPanelMakerName.SelectedIndex = 1
+            f.cmbKatasiki.SelectedIndex = f.cmbKatasiki.Items.IndexOf("KATA-3")
+            Assert.Equal("0.2", f.txtKaihouKok.Text)
+            Assert.Equal("0.9", f.txtKyokusenKok.Text)
+            f.cmbKatasiki.SelectedIndex = -1
+            f.cmbPanelKatasiki.SelectedIndex = 0
+            Assert.Equal("0.4", f.txtKaihou.Text)
+            f.cmbPanelKatasiki.SelectedIndex = -1
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeclinedOrFailedSaves_AreNotReportedAsDone()
+        TwoMakersWithModels()
+        Using f As New frmMaintenance()
+            f.Show()
+            Click(f, "btnPanelIchiran_Click")
+            f.cmbPanelMakerName.SelectedIndex = 0
+            f.cmbPanelKatasiki.SelectedIndex = 0
+            Click(f, "btnKatasikiSakujyo_Click")
+            AnsweringMessageBoxes(DialogResult.No, Sub() Click(f, "btnSaveKatasiki_Click"))
+            Assert.Equal("", f.lblMsgPnl.Text)
+
+            Execute("TRACE_PC", "DROP TABLE M_パネル情報")
+            Click(f, "btnSinkiKatasiki_Click")
+            f.txtPanelKatasikiCode.Text = "KATA-9"
+            For Each box In {f.txtTanraku, f.txtKaihou, f.txtTyokuretu, f.txtKyokusen}
+                box.Text = "0.1"
+            Next
+            Click(f, "btnSaveKatasiki_Click")
+            Assert.StartsWith("ＤＢ接続時エラー発生", f.lblMsgPnl.Text)
+
+            NewCustomerOnScreen(f)
+            Execute("TRACE_PC", "DROP TABLE M_顧客情報")
+            Click(f, "btnSave_Click")
+            Assert.StartsWith("ＤＢ接続時エラー発生", f.lblMsgKok.Text)
+        End Using
+        Assert.Equal(1, Query("SELECT * FROM M_パネルメーカー WHERE パネルメーカーコード = '0001'").Rows.Count)
     End Sub
 
 End Class

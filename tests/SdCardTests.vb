@@ -31,6 +31,7 @@ Public Class SdCardTests
 
         Using f As New frmInputCSV()
             f.Show()
+            Assert.True(ClosingTheFormItOpens(Sub() Click(f, "btnDriveSel_Click")).IsDisposed)
             f.txtInputPas.Text = card & "LIST\"
             Click(f, "btnDisp_Click")
             Dim rows = f.GridIchiran.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(4).Value & " " & r.Cells(5).Value & " " & r.Cells(6).Value & " " & r.Cells(7).Value).ToArray()
@@ -88,12 +89,17 @@ Public Class SdCardTests
 
         Using f As New frmOutPutCsv()
             f.Show()
+            Assert.True(ClosingTheFormItOpens(Sub() Click(f, "btnKokyaku_Click")).IsDisposed)
+            Assert.True(ClosingTheFormItOpens(Sub() Click(f, "btnDriveSel_Click")).IsDisposed)
             f.txtKNo.Text = "0001"
             f.txtName.Text = "山田"
             Click(f, "btnDisp_Click")
             Assert.Equal(1, f.GridIchiran.RowCount)
-            Click(f, "btnAllSelect_Click")
             f.txtCardPas.Text = card
+            Click(f, "btnOutputCSV_Click")
+            Assert.Equal("何も選択されていません。", f.lblMsg.Text)
+            Assert.True(f.btnOutputCSV.Enabled)
+            Click(f, "btnAllSelect_Click")
             Click(f, "btnOutputCSV_Click")
             Assert.Equal("測定データの書込が完了しました。", f.lblMsg.Text)
         End Using

@@ -24,6 +24,10 @@ Public Class StartupTests
             Assert.False(f.lblMsg.Visible)
             Assert.True(f.btnGraph.Enabled AndAlso f.btnMaintenance.Enabled AndAlso f.btnWariate.Enabled AndAlso f.btnOutCSV.Enabled)
             Assert.Contains(" : (", f.Text)
+            ' Each screen is released once it is closed.
+            For Each handler In {"btnInpCSV_Click", "btnOutCSV_Click", "btnMaintenance_Click", "btnGraph_Click", "btnWariate_Click", "btnDataHosyu_Click"}
+                Assert.True(ClosingTheFormItOpens(Sub() Click(f, handler)).IsDisposed, handler)
+            Next
         End Using
     End Sub
 

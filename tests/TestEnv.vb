@@ -145,6 +145,21 @@ Public Module TestEnv
         Return seen
     End Function
 
+    ''' <summary>Runs action, closing the first form that it opens; returns that form.</summary>
+    Public Function ClosingTheFormItOpens(action As Action) As Form
+        Dim before = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim opened As Form = Nothing
+        Using t As New Timer With {.Interval = 200, .Enabled = True}
+            AddHandler t.Tick,
+                Sub()
+                    If opened Is Nothing Then opened = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) Not before.Contains(x))
+                    If opened IsNot Nothing Then opened.Close()
+                End Sub
+            action()
+        End Using
+        Return opened
+    End Function
+
     ''' <summary>Calls a private method of the program by name.</summary>
     Public Function CallPrivate(target As Object, name As String, ParamArray args As Object()) As Object
         Dim m = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)

@@ -24,6 +24,7 @@ Public Class WariateTests
     <Fact>
     Public Sub TickedFiles_AreRegisteredWithTheirBytesAndLeaveUnknown()
         Using f = OpenFor("0001", "山田")
+            Assert.True(ClosingTheFormItOpens(Sub() Click(f, "btnKokyaku_Click")).IsDisposed)
             Click(f, "btnDisp_Click")
             Assert.Equal({"20261202", "20261201"}, f.GridIchiran.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value)))
             Click(f, "btnAllSelect_Click")
@@ -68,6 +69,24 @@ Public Class WariateTests
         End Using
         Assert.Equal("20261202", Query("SELECT 計測日 FROM T_計測管理").Rows(0)(0))
         Assert.True(File.Exists(Path.Combine(AppRoot, "UNKNOWN", "20261201", "1000VA01.CSV")))
+    End Sub
+
+    <Fact>
+    Public Sub UndoFailures_KeepTheMeasurementAssignedAndShowTheirMessage()
+        Assert.True(New clsSqlmdl().MakeKeisokuKanriData("0001", "20261201", "1000VA01.CSV"))
+        File.Delete(Path.Combine(AppRoot, "CSV", "20261201", "1000VA01.CSV"))
+        Using f = OpenFor("0001", "山田")
+            f.rdoKaijyo.Checked = True
+            Click(f, "btnDisp_Click")
+            f.GridIchiran(1, 0).Value = True
+            Assert.False(CallPrivate(f, "KokyakuKaijyo"))
+            Assert.StartsWith("割当解除に失敗しました。保存データが存在しません。", f.lblMsg.Text)
+            Assert.Equal(1, Query("SELECT * FROM T_計測管理").Rows.Count)
+
+            Execute("TRACE_PC", "DROP TABLE T_計測管理")
+            Click(f, "btnDisp_Click")
+            Assert.Equal("計測管理の取得に失敗しました。 >0001", f.lblMsg.Text)
+        End Using
     End Sub
 
 End Class
