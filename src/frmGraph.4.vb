@@ -323,24 +323,24 @@ Partial Public Class frmGraph
                         Exit Sub
                     End If
                 End If
+                ' PanelInf is loaded only when iKiso is 1 and the base is drawn alone: comparison off,
+                ' or on with no comparison data chosen. The comparison branch loads its own, and
+                ' otherwise PanelInf reaches GraphDisp_P1 as left by an earlier load.
+                If GraPara_P1.iKiso = 1 And (chkHikaku.Checked = False Or tSelectHikaku.sSyubetu = "") Then
+                    If tSelectKihon.sKatasiki.Trim() = "" Then
+                        MsgOut(lblMsg, "ERR", "「パネル型式」が未登録の為、グラフを表示できません。")
+                        Exit Sub
+                    End If
+                    If Not cSqlmdl.GetPanelInfKatasiki(tSelectKihon.sKatasiki, PanelInf) Then
+                        MsgOut(lblMsg, "ERR", "パネル情報の取得に失敗しました。")
+                        Exit Sub
+                    End If
+                End If
                 If chkHikaku.Checked = True Then
 
                     'データー比較がチェックされた場合
 
                     If tSelectHikaku.sSyubetu = "" Then
-
-                        ' Without comparison data the base curve still needs the panel
-                        ' information, as when comparison is off.
-                        If GraPara_P1.iKiso = 1 Then
-                            If tSelectKihon.sKatasiki.Trim() = "" Then
-                                MsgOut(lblMsg, "ERR", "「パネル型式」が未登録の為、グラフを表示できません。")
-                                Exit Sub
-                            End If
-                            If Not cSqlmdl.GetPanelInfKatasiki(tSelectKihon.sKatasiki, PanelInf) Then
-                                MsgOut(lblMsg, "ERR", "パネル情報の取得に失敗しました。")
-                                Exit Sub
-                            End If
-                        End If
 
                         If cGrpDisp.GraphDisp_P1(CChart, GraPara_P1, PanelInf, MinMax, csvKihon, False) = False Then
 
@@ -392,19 +392,6 @@ Partial Public Class frmGraph
                     End If
 
                 Else          'データー比較がチェックされていない場合
-
-                    ' PanelInf is loaded only when iKiso is 1. Otherwise it reaches GraphDisp_P1
-                    ' as left by an earlier load.
-                    If GraPara_P1.iKiso = 1 Then
-                        If tSelectKihon.sKatasiki.Trim() = "" Then
-                            MsgOut(lblMsg, "ERR", "「パネル型式」が未登録の為、グラフを表示できません。")
-                            Exit Sub
-                        End If
-                        If Not cSqlmdl.GetPanelInfKatasiki(tSelectKihon.sKatasiki, PanelInf) Then
-                            MsgOut(lblMsg, "ERR", "パネル情報の取得に失敗しました。")
-                            Exit Sub
-                        End If
-                    End If
 
                     If cGrpDisp.GraphDisp_P1(CChart, GraPara_P1, PanelInf, MinMax, csvKihon, False) = False Then
 
