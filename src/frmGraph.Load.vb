@@ -14,7 +14,7 @@ Imports System.IO ' System.IO.Fileの為
 Partial Public Class frmGraph
     Inherits System.Windows.Forms.Form
 
-#Region " 画面定義(2)ロード "
+#Region " 画面ロード "
     ''' <remarks>画面のロードイベント</remarks>
     Private Sub frmGraph_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
