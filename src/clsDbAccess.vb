@@ -11,7 +11,7 @@ Imports System.Data
 ''' </summary>
 Public Class clsDbAccess
 
-    Public DBMSTyep As String            'DBMSType
+    Public DBMSType As String            'DBMSType
     Public DbConnectionStr As String     'コネクションストリング
     Public LastErrInf As String          '最新のエラーログ出力情報
     Public ErrMsg As String = ""         'エラーログ出力文字列
@@ -48,7 +48,7 @@ Public Class clsDbAccess
         ' ErrMsg names the connection string.
         GetDataSet = False
         Try
-            Select Case DBMSTyep
+            Select Case DBMSType
                 Case 0  'Access
                     poOleDa = Nothing
                     ' The adapter opens and closes its own connection around Fill, so no
@@ -251,9 +251,9 @@ Public Class clsDbAccess
     '-- 備考  ：なし
     '-- 
     Public Function ErrLog(ByVal sConStr As String, ByVal sID As String, ByVal sErr As String)
-        ' Overwrites DBMSTyep and DbConnectionStr on this instance, so later calls on it use SQL
+        ' Overwrites DBMSType and DbConnectionStr on this instance, so later calls on it use SQL
         ' Server and sConStr.
-        DBMSTyep = 1
+        DBMSType = 1
         DbConnectionStr = sConStr
         Dim ssql As String = "INSERT INTO ErrLog VALUES( "
         ' Doubling single quotes keeps the ID and message inside their string literals. With no

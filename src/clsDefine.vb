@@ -13,7 +13,7 @@ Public Class clsDefine
     ''' The LIST, CSV and LOG names end in a backslash so a file name can be appended directly; this
     ''' one and the BACKUP and INITDB names do not.
     ''' </summary>
-    Public Const P_CSV_UNKNOW_DIR As String = "UNKNOWN"                     '未確認一時保存ディレクトリ
+    Public Const P_CSV_UNKNOWN_DIR As String = "UNKNOWN"                     '未確認一時保存ディレクトリ
     Public Const P_LOG_DIR As String = "LOG\"      'エラーログディレクトリ
     Public Const P_CSV_LENGTH As Integer = 12                       '識別コードの長さ
     Public Const P_CSV_DIRPTN As String = "????????"          'CSVデータセットマッチパターン

@@ -349,10 +349,6 @@ Public Class clsGraph
         CChart.ChartArea.AxisY.Max = dMax_Y1 * 1.1
         CChart.ChartArea.AxisY2.Max = dMax_Y2 * 1.1
 
-
-        CChart.ChartArea.AxisY.Max = dMax_Y1 * 1.1
-        CChart.ChartArea.AxisY2.Max = dMax_Y2 * 1.1
-
         CChart.ChartArea.AxisX.GridMajor.Visible = True
         ' Time-series charts format the X axis as clock time. The XY charts below switch it back
         ' to numeric.
@@ -494,32 +490,30 @@ Public Class clsGraph
             ' current times (1000 / irradiance − 1) and the Pmax coefficient times (25 −
             ' temperature). For example, 5.0 A at 800 W/m² and 45 °C, with a reference current of
             ' 8.0 A and a coefficient of 0.004, gives 5.0 + 8.0 × 0.25 + 0.004 × (−20) = 6.92 A.
-            dKijunV = dDeltaI + dKijunI * (dRsdInfIrrad / dPvIrrad - 1) + dTanraku * (dRsdInfTemp - dPvTemp)
-            yData(i) = dKijunV
+            yData(i) = dDeltaI + dKijunI * (dRsdInfIrrad / dPvIrrad - 1) + dTanraku * (dRsdInfTemp - dPvTemp)
 
             dMax = Math.Max(dMax, yData(i))
         Next
 
-        ' This loop must run after the current loop. Until here dKijunI holds the reference
-        ' current, and from here on it is reused to hold the corrected voltage.
+        ' This loop reads the corrected currents in yData, so it must run after the current loop.
         For i = 0 To csvData.iDtCnt - 1
             dDeltaV = csvData.tData(i).fData(nIndex + 1)
             If (i > 0) Then
                 ' After the first row, the series-resistance term and the knee term are subtracted
                 ' as well, both built from the same row's measured and corrected currents.
-                dKijunI = dDeltaV + dKaihou * (dRsdInfTemp - dPvTemp) - dTyokuretu * (yData(i) - csvData.tData(i).fData(nIndex)) - dKyokusen * yData(i) * (dRsdInfTemp - dPvTemp)
+                dKijunV = dDeltaV + dKaihou * (dRsdInfTemp - dPvTemp) - dTyokuretu * (yData(i) - csvData.tData(i).fData(nIndex)) - dKyokusen * yData(i) * (dRsdInfTemp - dPvTemp)
             Else
                 '開放ボルテージ
-                dKijunI = dDeltaV + dKaihou * (dRsdInfTemp - dPvTemp)
+                dKijunV = dDeltaV + dKaihou * (dRsdInfTemp - dPvTemp)
             End If
 
             'X軸の最小値（電圧）
-            dMin_X = Math.Min(dMin_X, dKijunI)
+            dMin_X = Math.Min(dMin_X, dKijunV)
             'X軸の最大値（電圧）
-            dMax_X = Math.Max(dMax_X, dKijunI)
+            dMax_X = Math.Max(dMax_X, dKijunV)
 
             ReDim Preserve xData(i)
-            xData(i) = dKijunI
+            xData(i) = dKijunV
         Next
 
         ds1.X.CopyDataIn(xData)

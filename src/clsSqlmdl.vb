@@ -22,7 +22,7 @@ Public Class clsSqlmdl
         If Environment.GetEnvironmentVariable("TRACE_PC_CONNECTION") <> "" Then
             clsDBO.DbConnectionStr = Environment.GetEnvironmentVariable("TRACE_PC_CONNECTION")
         End If
-        clsDBO.DBMSTyep = 1
+        clsDBO.DBMSType = 1
     End Sub
 
     'SQL文字列リテラル用のエスケープ

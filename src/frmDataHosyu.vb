@@ -22,7 +22,7 @@ Public Class frmDataHosyu
         lblKokyakuCode.Text = ""
         lblKokyakuName.Text = ""
         rdoKokyaku.Checked = True
-        rdoUnkouwn.Checked = False
+        rdoUnknown.Checked = False
 
         chkDBOnly.Checked = False
 
@@ -652,7 +652,7 @@ Err_End:
     ''' Deletes one CSV and removes its date folder when no file matching ????????.CSV remains.
     ''' Returns False when the file does not exist, leaving sErrMsg unchanged.
     ''' </summary>
-    Private Function DeleteCsvFileData(ByVal sUnkouwPath As String, ByVal sDir As String, ByVal sName As String, ByRef sErrMsg As String) As Boolean
+    Private Function DeleteCsvFileData(ByVal sUnknownPath As String, ByVal sDir As String, ByVal sName As String, ByRef sErrMsg As String) As Boolean
 
         Dim fio As New clsFileIO
         Dim checkfile As String
@@ -665,14 +665,14 @@ Err_End:
 
         DeleteCsvFileData = False
 
-        checkfile = sUnkouwPath & "\" & sDir & "\" & sName
+        checkfile = sUnknownPath & "\" & sDir & "\" & sName
 
         '対象CSV存在
         If fio.pfCheckFile(checkfile) Then
             '対象CSV削除
             If fio.pfDeleteFile(checkfile) Then
                 '対象日付フォルダに他のファイルが残っているかチェック
-                pathname = sUnkouwPath & "\" & sDir
+                pathname = sUnknownPath & "\" & sDir
                 ' Only names matching the pattern are counted when deciding whether to remove the
                 ' folder.
                 If fio.pfGetFiles(pathname, "????????.CSV", filenames) Then
@@ -767,12 +767,12 @@ Err_End:
         If chkDBOnly.Checked = False Then
             'データベース以外
             Dim SystemPath As String
-            Dim SrcCSVPAth As String
+            Dim SrcCSVPath As String
             SystemPath = Application.StartupPath & "\..\"
 
-            SrcCSVPAth = SystemPath & "CSV\"
+            SrcCSVPath = SystemPath & "CSV\"
 
-            If Not fio.pfCopyDir(SrcCSVPAth, BackupPath & "\" & txtBackupFile.Text & "_CSV\") Then
+            If Not fio.pfCopyDir(SrcCSVPath, BackupPath & "\" & txtBackupFile.Text & "_CSV\") Then
                 Call MsgOut(lblBackupMsg, "ERR", "ＣＳＶデータの保存に失敗しました。")
                 GoTo Err_End
             End If

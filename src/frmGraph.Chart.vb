@@ -576,9 +576,9 @@ Partial Public Class frmGraph
     ''' Splits pData into one CsvData per calendar day of dtTime, copying the headers into each.
     ''' Also sets pMAXDAY.
     ''' </summary>
-    Private Function BunkauKihonData(ByVal pData As clsDefine.CsvData, ByRef pDataDay() As clsDefine.CsvData) As Boolean
+    Private Function BunkatuKihonData(ByVal pData As clsDefine.CsvData, ByRef pDataDay() As clsDefine.CsvData) As Boolean
 
-        Dim bDatafFlag As Boolean = False
+        Dim bDataFlag As Boolean = False
         Dim iDtNum As Integer
         Dim sDay As String = ""
         Dim i As Integer
@@ -651,11 +651,11 @@ Partial Public Class frmGraph
         ' days. One or two days give False.
         If pMAXDAY > 1 Then
 
-            bDatafFlag = True
+            bDataFlag = True
 
         End If
 
-        Return bDatafFlag
+        Return bDataFlag
 
     End Function
 
@@ -690,7 +690,7 @@ Partial Public Class frmGraph
 
                 ReDim pData.tData(i).fData(pDataDay.tData(i).fData.Length)
                 pData.tData(i).dtTime = pDataDay.tData(i).dtTime
-                ' As in BunkauKihonData, fData refers to the same array as the day row.
+                ' As in BunkatuKihonData, fData refers to the same array as the day row.
                 pData.tData(i).fData = pDataDay.tData(i).fData
 
             Next
@@ -714,7 +714,7 @@ Partial Public Class frmGraph
 
         lblRenzokuDate.Visible = bAction
         btnRenzokuBefore.Visible = bAction
-        btnRenzikuNext.Visible = bAction
+        btnRenzokuNext.Visible = bAction
 
     End Sub
 
@@ -727,7 +727,7 @@ Partial Public Class frmGraph
         End If
     End Sub
 
-    Private Sub btnRenzikuNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRenzikuNext.Click
+    Private Sub btnRenzokuNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRenzokuNext.Click
         If DayPageControl(1) Then
             btnGraphDisp_Click(sender, e)
         End If

@@ -172,7 +172,7 @@ Partial Class frmGraph
         Me.Label49 = New System.Windows.Forms.Label
         Me.Label50 = New System.Windows.Forms.Label
         Me.btnRenzokuBefore = New System.Windows.Forms.Button
-        Me.btnRenzikuNext = New System.Windows.Forms.Button
+        Me.btnRenzokuNext = New System.Windows.Forms.Button
         Me.lblRenzokuDate = New System.Windows.Forms.Label
         CType(Me.GridKihon, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.GridSyousai, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -1901,14 +1901,14 @@ Partial Class frmGraph
         Me.btnRenzokuBefore.TabIndex = 100
         Me.btnRenzokuBefore.UseVisualStyleBackColor = True
         '
-        'btnRenzikuNext
+        'btnRenzokuNext
         '
-        Me.btnRenzikuNext.Image = CType(resources.GetObject("btnRenzikuNext.Image"), System.Drawing.Image)
-        Me.btnRenzikuNext.Location = New System.Drawing.Point(941, 48)
-        Me.btnRenzikuNext.Name = "btnRenzikuNext"
-        Me.btnRenzikuNext.Size = New System.Drawing.Size(40, 20)
-        Me.btnRenzikuNext.TabIndex = 101
-        Me.btnRenzikuNext.UseVisualStyleBackColor = True
+        Me.btnRenzokuNext.Image = CType(resources.GetObject("btnRenzokuNext.Image"), System.Drawing.Image)
+        Me.btnRenzokuNext.Location = New System.Drawing.Point(941, 48)
+        Me.btnRenzokuNext.Name = "btnRenzokuNext"
+        Me.btnRenzokuNext.Size = New System.Drawing.Size(40, 20)
+        Me.btnRenzokuNext.TabIndex = 101
+        Me.btnRenzokuNext.UseVisualStyleBackColor = True
         '
         'lblRenzokuDate
         '
@@ -1928,7 +1928,7 @@ Partial Class frmGraph
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(1016, 693)
         Me.Controls.Add(Me.lblRenzokuDate)
-        Me.Controls.Add(Me.btnRenzikuNext)
+        Me.Controls.Add(Me.btnRenzokuNext)
         Me.Controls.Add(Me.btnRenzokuBefore)
         Me.Controls.Add(Me.grpKijunData)
         Me.Controls.Add(Me.grpTokusei)

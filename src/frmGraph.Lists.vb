@@ -437,7 +437,7 @@ DispHikakuIchiran_EXIT:
                 pMAXDAY = 0
                 pCURDAY = 0
                 '連続データの分割
-                If BunkauKihonData(csvKihon, pcsvKihonDay) = True Then
+                If BunkatuKihonData(csvKihon, pcsvKihonDay) = True Then
 
                     '0番目のデータをコピー
                     copyKihonData(pcsvKihonDay(pCURDAY), csvKihon)

@@ -107,7 +107,7 @@ Partial Class frmGraph
     Friend WithEvents Label49 As System.Windows.Forms.Label
     Friend WithEvents Label50 As System.Windows.Forms.Label
     Friend WithEvents btnRenzokuBefore As System.Windows.Forms.Button
-    Friend WithEvents btnRenzikuNext As System.Windows.Forms.Button
+    Friend WithEvents btnRenzokuNext As System.Windows.Forms.Button
     Friend WithEvents lblRenzokuDate As System.Windows.Forms.Label
 
     ''' <summary>

@@ -1,6 +1,6 @@
 Public Class frmInputCSV
 
-    Private Sub frmIntutCVS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmInputCSV_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '初期表示設定
 
         'パスセット
@@ -281,7 +281,7 @@ Public Class frmInputCSV
         Dim sOutPath As String
         Dim sName As String
         Dim sDir As String
-        Dim sUnkouwOutpath As String
+        Dim sUnknownOutpath As String
         Dim i As Integer
 
 
@@ -300,7 +300,7 @@ Public Class frmInputCSV
                 sInPath = txtInputPas.Text & GridIchiran(2, i).Value & "\"
                 ' The store sits beside the program folder: StartupPath\..\CSV\<date folder>\.
                 sOutPath = Application.StartupPath & "\..\" & "CSV\" & GridIchiran(2, i).Value & "\"
-                sUnkouwOutpath = Application.StartupPath & "\..\" & "UNKNOWN" & "\" & GridIchiran(2, i).Value & "\"
+                sUnknownOutpath = Application.StartupPath & "\..\" & "UNKNOWN" & "\" & GridIchiran(2, i).Value & "\"
 
 
                 sDir = GridIchiran(2, i).Value
@@ -314,7 +314,7 @@ Public Class frmInputCSV
                 End If
 
                 '未同定データ
-                If SaveCsvDataUnkouw(sInPath, sUnkouwOutpath, sDir, sName) = False Then
+                If SaveCsvDataUnknown(sInPath, sUnknownOutpath, sDir, sName) = False Then
                     MsgOut(lblMsg, "ERR", "データ取込エラー : " & sInPath & sName)
                     Me.Cursor = Cursors.Default
                     Exit Sub
@@ -378,7 +378,7 @@ Public Class frmInputCSV
 
     End Function
 
-    Private Function SaveCsvDataUnkouw(ByVal sInPath As String, ByVal sUnkouwPath As String, ByVal sDir As String, ByVal sName As String) As Boolean
+    Private Function SaveCsvDataUnknown(ByVal sInPath As String, ByVal sUnknownPath As String, ByVal sDir As String, ByVal sName As String) As Boolean
         'CSV（未同定）格納
 
 
@@ -389,7 +389,7 @@ Public Class frmInputCSV
         Dim sOutPathFile As String
 
         sInPathFile = sInPath & sName
-        sOutPathFile = sUnkouwPath & sName
+        sOutPathFile = sUnknownPath & sName
 
         '同定済み（登録）処理済みチェック(DB検索)
         If cSQL.chkTourokuSumi(sDir, sName) = True Then
@@ -406,9 +406,9 @@ Public Class frmInputCSV
         If cFile.pfCheckFile(sOutPathFile) = False Then
 
             'フォルダ有無チェック
-            If cFile.pfCheckDir(sUnkouwPath) = False Then
+            If cFile.pfCheckDir(sUnknownPath) = False Then
 
-                If cFile.pfMakeDir(sUnkouwPath) = True Then
+                If cFile.pfMakeDir(sUnknownPath) = True Then
                     If cFile.pfCopyFile(sInPathFile, sOutPathFile, False) = True Then
                         bResult = True
                     Else

@@ -156,7 +156,7 @@ Public Class frmMaintenance
         ' blank.
         If dlgCust.DialogResult = Windows.Forms.DialogResult.OK Then
             '   選択あり
-            Call ClearKotyakuTable(workTbl)
+            Call ClearKokyakuTable(workTbl)
             If dlgCust.sKokyakuName.Trim <> "" Then
                 '   選択データあり
                 txtName.Text = dlgCust.sKokyakuName
@@ -209,7 +209,7 @@ Public Class frmMaintenance
 
         '--   顧客テーブル初期化
         lblModeKok.Text = "新規登録"
-        Call ClearKotyakuTable(workTbl)
+        Call ClearKokyakuTable(workTbl)
         Call SetTableToGamen(workTbl)
 
         sArrMakerName.Clear()
@@ -349,7 +349,7 @@ Public Class frmMaintenance
         '--   顧客テーブル初期化
         lblModeKok.Text = "変更"
         ' Clears the record and the screen only. Nothing is written to the database.
-        Call ClearKotyakuTable(tblKokyaku)
+        Call ClearKokyakuTable(tblKokyaku)
         Call SetTableToGamen(tblKokyaku)
 
     End Sub
@@ -394,7 +394,7 @@ Public Class frmMaintenance
                 End If
 
                 '   テーブル初期化
-                Call ClearKotyakuTable(tblKokyaku)
+                Call ClearKokyakuTable(tblKokyaku)
                 ' The form is emptied after a successful save. Saving again in "変更" mode then
                 ' fails the customer-number check.
                 Call SetTableToGamen(tblKokyaku)
@@ -423,7 +423,7 @@ Public Class frmMaintenance
                         If objSql.DeleteKokyakuInf(txtKokyakuCode.Text.Trim) Then
                             '   削除OK
                             '   テーブル初期化
-                            Call ClearKotyakuTable(tblKokyaku)
+                            Call ClearKokyakuTable(tblKokyaku)
                             Call SetTableToGamen(tblKokyaku)
                         Else
                             '   削除失敗
@@ -682,10 +682,9 @@ Public Class frmMaintenance
 
         Dim objSql As New clsSqlmdl
         Dim fChk As Single
-        ' This local PANEL shadows the form's tblPanel array. Only this single record is sent to
-        ' the database. The panel tab's tblPanelKata is refreshed afterwards through
-        ' cmbPanelMakerName_SelectedIndexChanged.
-        Dim tblPanel As New PANEL
+        ' Only this single record is sent to the database. The panel tab's tblPanelKata is
+        ' refreshed afterwards through cmbPanelMakerName_SelectedIndexChanged.
+        Dim PanelInf As New PANEL
 
         '   初期処理
         Dim sErrMsg As String = ""
@@ -720,7 +719,7 @@ Public Class frmMaintenance
 
                 ' The type is saved under the maker currently selected in cmbPanelMakerName.
                 sPanelMakerCodeAf = Split(CStr(sArrMakerName(cmbPanelMakerName.SelectedIndex)), ",")
-                tblPanel.sPanelMaker = sPanelMakerCodeAf(0)
+                PanelInf.sPanelMaker = sPanelMakerCodeAf(0)
 
                 '   パネル型式が設定されているか
                 If txtPanelKatasikiCode.Text.Trim = "" Then
@@ -728,7 +727,7 @@ Public Class frmMaintenance
                     Call MsgOut(lblMsgPnl, "ERR", "パネル型式が設定されていません")
                     Exit Sub
                 End If
-                tblPanel.sPanelKata = txtPanelKatasikiCode.Text.Trim
+                PanelInf.sPanelKata = txtPanelKatasikiCode.Text.Trim
 
                 '       短絡電流温度係数が設定されているか
                 If txtTanraku.Text.Trim <> "" Then
@@ -737,7 +736,7 @@ Public Class frmMaintenance
                         ' TryParse only tests the value. CSng then converts the same text. Each of
                         ' the four values is required and numeric, and the first failure stops the
                         ' save with its own message.
-                        tblPanel.fTanraku = CSng(txtTanraku.Text)
+                        PanelInf.fTanraku = CSng(txtTanraku.Text)
                     Else
                         '       設定エラーの場合
                         Call MsgOut(lblMsgPnl, "ERR", "「短絡電流温度係数」設定エラー")
@@ -756,7 +755,7 @@ Public Class frmMaintenance
                         ' As the on-screen note says, this value already includes the number of
                         ' panels in series. For example, -0.1 V/℃ per panel × 10 panels is entered
                         ' as -1.0.
-                        tblPanel.fKaihou = CSng(txtKaihou.Text)
+                        PanelInf.fKaihou = CSng(txtKaihou.Text)
                     Else
                         '       設定エラーの場合
                         Call MsgOut(lblMsgPnl, "ERR", "「開放電圧温度係数」設定エラー")
@@ -772,7 +771,7 @@ Public Class frmMaintenance
                 If txtTyokuretu.Text.Trim <> "" Then
                     '       数字に変換できるか
                     If Single.TryParse(txtTyokuretu.Text, fChk) = True Then
-                        tblPanel.fTyokuretu = CSng(txtTyokuretu.Text)
+                        PanelInf.fTyokuretu = CSng(txtTyokuretu.Text)
                     Else
                         '       設定エラーの場合
                         Call MsgOut(lblMsgPnl, "ERR", "「直列抵抗値」設定エラー")
@@ -788,7 +787,7 @@ Public Class frmMaintenance
                 If txtKyokusen.Text.Trim <> "" Then
                     '       数字に変換できるか
                     If Single.TryParse(txtKyokusen.Text, fChk) = True Then
-                        tblPanel.fKyokusen = CSng(txtKyokusen.Text)
+                        PanelInf.fKyokusen = CSng(txtKyokusen.Text)
                     Else
                         '       設定エラーの場合
                         Call MsgOut(lblMsgPnl, "ERR", "「曲線因子」設定エラー")
@@ -801,7 +800,7 @@ Public Class frmMaintenance
                 End If
 
                 '   データ更新処理
-                If objSql.UpdatePanelKatasiki(tblPanel, sErrMsg) Then
+                If objSql.UpdatePanelKatasiki(PanelInf, sErrMsg) Then
                     '       更新OK
                 Else
                     '       更新NG
@@ -1036,7 +1035,7 @@ Public Class frmMaintenance
     '   機能説明    :   
     '   備考        :   
     '----------------------------------------------------------
-    Private Sub ClearKotyakuTable(ByRef tblKokyaku As KOKYAKU)
+    Private Sub ClearKokyakuTable(ByRef tblKokyaku As KOKYAKU)
 
         ' Resets every record field to "" and also resets the maker and type combos and the
         ' coefficient boxes. The other text boxes change only when SetTableToGamen is called.

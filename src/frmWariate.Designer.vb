@@ -42,7 +42,7 @@ Partial Class frmWariate
         Me.Label2 = New System.Windows.Forms.Label
         Me.btnClose = New System.Windows.Forms.Button
         Me.btnAction = New System.Windows.Forms.Button
-        Me.rdoWriate = New System.Windows.Forms.RadioButton
+        Me.rdoWariate = New System.Windows.Forms.RadioButton
         Me.rdoKaijyo = New System.Windows.Forms.RadioButton
         Me.lblMsg = New System.Windows.Forms.Label
         CType(Me.GridIchiran, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -200,16 +200,16 @@ Partial Class frmWariate
         Me.btnAction.Text = "顧客割当"
         Me.btnAction.UseVisualStyleBackColor = True
         '
-        'rdoWriate
+        'rdoWariate
         '
-        Me.rdoWriate.AutoSize = True
-        Me.rdoWriate.Location = New System.Drawing.Point(25, 27)
-        Me.rdoWriate.Name = "rdoWriate"
-        Me.rdoWriate.Size = New System.Drawing.Size(71, 16)
-        Me.rdoWriate.TabIndex = 0
-        Me.rdoWriate.TabStop = True
-        Me.rdoWriate.Text = "顧客割当"
-        Me.rdoWriate.UseVisualStyleBackColor = True
+        Me.rdoWariate.AutoSize = True
+        Me.rdoWariate.Location = New System.Drawing.Point(25, 27)
+        Me.rdoWariate.Name = "rdoWariate"
+        Me.rdoWariate.Size = New System.Drawing.Size(71, 16)
+        Me.rdoWariate.TabIndex = 0
+        Me.rdoWariate.TabStop = True
+        Me.rdoWariate.Text = "顧客割当"
+        Me.rdoWariate.UseVisualStyleBackColor = True
         '
         'rdoKaijyo
         '
@@ -238,7 +238,7 @@ Partial Class frmWariate
         Me.ClientSize = New System.Drawing.Size(799, 463)
         Me.Controls.Add(Me.lblMsg)
         Me.Controls.Add(Me.rdoKaijyo)
-        Me.Controls.Add(Me.rdoWriate)
+        Me.Controls.Add(Me.rdoWariate)
         Me.Controls.Add(Me.btnAllKaijyo)
         Me.Controls.Add(Me.btnAllSelect)
         Me.Controls.Add(Me.btnDisp)
@@ -269,7 +269,7 @@ Partial Class frmWariate
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents btnClose As System.Windows.Forms.Button
     Friend WithEvents btnAction As System.Windows.Forms.Button
-    Friend WithEvents rdoWriate As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoWariate As System.Windows.Forms.RadioButton
     Friend WithEvents rdoKaijyo As System.Windows.Forms.RadioButton
     Friend WithEvents lblMsg As System.Windows.Forms.Label
     Friend WithEvents Col1 As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -18,7 +18,7 @@ Public Class frmWariate
 
         ' Setting this raises CheckedChanged, which sets the action button text and clears the
         ' grid.
-        rdoWriate.Checked = True
+        rdoWariate.Checked = True
         rdoKaijyo.Checked = False
         ' Customer fields are filled only from the 参照 dialog. The white back color keeps the
         ' disabled text readable.
@@ -77,8 +77,8 @@ Public Class frmWariate
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub rdoWriate_CheckedChanged(ByVal sender As System.Object, _
-                                         ByVal e As System.EventArgs) Handles rdoWriate.CheckedChanged
+    Private Sub rdoWariate_CheckedChanged(ByVal sender As System.Object, _
+                                         ByVal e As System.EventArgs) Handles rdoWariate.CheckedChanged
 
         btnAction.Text = "顧客割当"
         ' The grid is cleared so rows listed for one mode are never processed by the other action.
@@ -102,7 +102,7 @@ Public Class frmWariate
         Call MsgOut(lblMsg, "INFO", "")
         Me.Cursor = Cursors.WaitCursor
 
-        If rdoWriate.Checked Then
+        If rdoWariate.Checked Then
             Call DispWariateIchiran()
         Else
             Call DispKaijyoIchiran()
@@ -135,7 +135,7 @@ Public Class frmWariate
         Me.Cursor = Cursors.WaitCursor
         ' After assigning, the unassigned list is rebuilt so that moved files disappear from it.
         ' Unassigning runs only after Yes; answering No changes nothing.
-        If rdoWriate.Checked = True Then
+        If rdoWariate.Checked = True Then
             '--- 顧客割当
             Call KokyakuWariate()
             '--- 一覧表示
@@ -246,24 +246,24 @@ END_PROC:
         Dim sCsvPath As String
         Dim sCheckKind As String
         Dim sFdtFile() As String = {""}
-        Dim sCsvUnkouwPath As String
+        Dim sCsvUnknownPath As String
         Dim j As Integer
         Dim k As Integer
         Dim m As Integer
 
         ' The trailing backslash matters: the strip at 530 removes exactly this many characters,
         ' leaving the 8-character folder name.
-        sCsvUnkouwPath = Application.StartupPath & "\..\UNKNOWN\"
+        sCsvUnknownPath = Application.StartupPath & "\..\UNKNOWN\"
 
         '--- 一覧クリア
         Me.GridIchiran.Rows.Clear()
 
         ' When no folder list is returned, the grid stays empty and no message is shown.
-        If objIO.pfGetDirs(sCsvUnkouwPath, "????????", sCsvDir) Then
+        If objIO.pfGetDirs(sCsvUnknownPath, "????????", sCsvDir) Then
             For i = 0 To sCsvDir.Length - 1
-                ' This relies on every returned entry starting with sCsvUnkouwPath. A shorter
+                ' This relies on every returned entry starting with sCsvUnknownPath. A shorter
                 ' entry makes Substring throw.
-                sCsvDir(i) = sCsvDir(i).Substring(sCsvUnkouwPath.Length, 8)
+                sCsvDir(i) = sCsvDir(i).Substring(sCsvUnknownPath.Length, 8)
             Next
             '--- フォルダー一覧の降順設定
             Array.Sort(sCsvDir)
@@ -271,7 +271,7 @@ END_PROC:
             m = 0
             ' m is not reset per folder, so the No column runs on across all folders.
             For j = 0 To sCsvDir.Length - 1
-                sCsvPath = sCsvUnkouwPath & sCsvDir(j) & "\"
+                sCsvPath = sCsvUnknownPath & sCsvDir(j) & "\"
 
                 If objIO.pfGetFiles(sCsvPath, "????????.CSV", sFdtFile) Then
                     iRows = 0
@@ -449,10 +449,8 @@ END_PROC:
         Dim sCsvPath As String       'csvデータ
         Dim iRows As Integer
         Dim i As Integer
-        ' These locals shadow the form's text boxes. Inside this function, txtKNo is a row's date
-        ' folder; the customer number is read only through Me.txtKNo.Text.
-        Dim txtKNo As String
-        Dim txtName As String
+        Dim sDate As String
+        Dim sFileName As String
         Dim bRtnCode As Boolean
         Dim sErrMsg As String = ""
         Dim sErrPath As String = ""
@@ -472,10 +470,10 @@ END_PROC:
             If Me.GridIchiran.Item(1, i).Value = True Then
                 iRows = iRows + 1
 
-                txtKNo = Me.GridIchiran.Item(2, i).Value
-                txtName = Me.GridIchiran.Item(3, i).Value
-                If objSql.ChkKeisokuKanri(txtKNo, txtName, sErrMsg) Then
-                    Call MsgOut(lblMsg, "ERR", txtKNo & "\" & txtName & " は、" & sErrMsg & " で既に登録されています。")
+                sDate = Me.GridIchiran.Item(2, i).Value
+                sFileName = Me.GridIchiran.Item(3, i).Value
+                If objSql.ChkKeisokuKanri(sDate, sFileName, sErrMsg) Then
+                    Call MsgOut(lblMsg, "ERR", sDate & "\" & sFileName & " は、" & sErrMsg & " で既に登録されています。")
                     GoTo END_PROC
                 End If
             End If
@@ -490,19 +488,19 @@ END_PROC:
         For i = 0 To Me.GridIchiran.RowCount - 1
             If Me.GridIchiran.Item(1, i).Value = True Then
 
-                txtKNo = Me.GridIchiran.Item(2, i).Value
-                txtName = Me.GridIchiran.Item(3, i).Value
-                ' No trailing backslash here; DeleteCsvDataUnkouw adds the separator itself.
+                sDate = Me.GridIchiran.Item(2, i).Value
+                sFileName = Me.GridIchiran.Item(3, i).Value
+                ' No trailing backslash here; DeleteCsvDataUnknown adds the separator itself.
                 sCsvPath = Application.StartupPath & "\..\UNKNOWN"
                 '--- 計測管理に割り当てデータの追加
-                If objSql.MakeKeisokuKanriData(Me.txtKNo.Text, txtKNo, txtName) = False Then
-                    Call MsgOut(lblMsg, "ERR", "計測管理の登録に失敗しました。 : " & sCsvPath & "\" & txtKNo & "\" & txtName)
+                If objSql.MakeKeisokuKanriData(Me.txtKNo.Text, sDate, sFileName) = False Then
+                    Call MsgOut(lblMsg, "ERR", "計測管理の登録に失敗しました。 : " & sCsvPath & "\" & sDate & "\" & sFileName)
                     GoTo END_PROC
                 End If
                 ' The record is already written at this point, so a delete failure leaves the file
                 ' listed as unassigned while also registered.
-                If DeleteCsvDataUnkouw(sCsvPath, txtKNo, txtName, sErrPath) = False Then
-                    Call MsgOut(lblMsg, "ERR", "未登録データ　削除エラー : " & sCsvPath & "\" & txtKNo & "\" & txtName)
+                If DeleteCsvDataUnknown(sCsvPath, sDate, sFileName, sErrPath) = False Then
+                    Call MsgOut(lblMsg, "ERR", "未登録データ　削除エラー : " & sCsvPath & "\" & sDate & "\" & sFileName)
                     GoTo END_PROC
                 End If
 
@@ -522,15 +520,15 @@ END_PROC:
     Private Function KokyakuKaijyo() As Boolean
         '--- ローカル変数の定義
         Dim objSql As New clsSqlmdl
-        Dim txtKNo As String
-        Dim txtName As String
+        Dim sDate As String
+        Dim sFileName As String
         Dim bRtnCode As Boolean
         Dim sErrMsg As String = ""
         Dim sErrPath As String = ""
         Dim i As Integer
         Dim iRows As Integer
         Dim sCsvPath As String
-        Dim sUnkowPath As String
+        Dim sUnknownPath As String
 
         '--- メッセージクリア
         Call MsgOut(lblMsg, "INFO", "")
@@ -538,7 +536,7 @@ END_PROC:
         bRtnCode = False
 
         sCsvPath = Application.StartupPath & "\..\CSV\"
-        sUnkowPath = Application.StartupPath & "\..\UNKNOWN"
+        sUnknownPath = Application.StartupPath & "\..\UNKNOWN"
 
         '--- 対象データ数取得
         iRows = 0
@@ -548,11 +546,11 @@ END_PROC:
             If Me.GridIchiran.Item(1, i).Value = True Then
                 iRows = iRows + 1
 
-                txtKNo = Me.GridIchiran.Item(2, i).Value
-                txtName = Me.GridIchiran.Item(3, i).Value
+                sDate = Me.GridIchiran.Item(2, i).Value
+                sFileName = Me.GridIchiran.Item(3, i).Value
                 '--- 未登録データ用フォルダーへのコピー
-                If CopyCsvToUnkouw(sCsvPath, sUnkowPath, txtKNo, txtName, sErrPath) = False Then
-                    Call MsgOut(lblMsg, "ERR", "割当解除に失敗しました。" & sErrPath & " >" & sUnkowPath & "\" & txtKNo & "\" & txtName)
+                If CopyCsvToUnknown(sCsvPath, sUnknownPath, sDate, sFileName, sErrPath) = False Then
+                    Call MsgOut(lblMsg, "ERR", "割当解除に失敗しました。" & sErrPath & " >" & sUnknownPath & "\" & sDate & "\" & sFileName)
                     GoTo END_PROC
                 End If
 
@@ -578,13 +576,13 @@ END_PROC:
     ''' <summary>
     ''' 未登録データから指定されたデータを削除する関数
     ''' </summary>
-    ''' <param name="sUnkouwPath">未登録データパス</param>
+    ''' <param name="sUnknownPath">未登録データパス</param>
     ''' <param name="sDir">指定フォルダー</param>
     ''' <param name="sName">指定ファイル</param>
     ''' <param name="sErrMsg">[OUT] エラーメッセージ</param>
     ''' <returns>成功／失敗</returns>
     ''' <remarks></remarks>
-    Private Function DeleteCsvDataUnkouw(ByVal sUnkouwPath As String, _
+    Private Function DeleteCsvDataUnknown(ByVal sUnknownPath As String, _
                                          ByVal sDir As String, _
                                          ByVal sName As String, _
                                          ByRef sErrMsg As String) As Boolean
@@ -598,11 +596,11 @@ END_PROC:
         bRtnCode = False
 
         '--- ファイル削除
-        sDeletedFile = sUnkouwPath & "\" & sDir & "\" & sName
+        sDeletedFile = sUnknownPath & "\" & sDir & "\" & sName
         ' When the file does not exist, this returns False with sErrMsg left empty.
         If objIO.pfCheckFile(sDeletedFile) Then
             If objIO.pfDeleteFile(sDeletedFile) Then
-                sCsvDir = sUnkouwPath & "\" & sDir
+                sCsvDir = sUnknownPath & "\" & sDir
                 ' Once no CSV remains, the date folder is removed so the listing shows no empty
                 ' folder.
                 If objIO.pfGetFiles(sCsvDir, "????????.CSV", sCsvFile) Then
@@ -630,14 +628,14 @@ END_PROC:
     ''' データ保存フォルダーから 未登録データフォルダへ指定されたデータを移動する関数
     ''' </summary>
     ''' <param name="sCsvPath">csvデータフォルダー</param>
-    ''' <param name="sUnkouwPath">未登録データフォルダー</param>
+    ''' <param name="sUnknownPath">未登録データフォルダー</param>
     ''' <param name="sDate">測定データ</param>
     ''' <param name="sFileName">ファイル名</param>
     ''' <param name="sErrMsg">[OUT]エラーメッセージ</param>
     ''' <returns>成功／失敗</returns>
     ''' <remarks></remarks>
-    Private Function CopyCsvToUnkouw(ByVal sCsvPath As String, _
-                                     ByVal sUnkouwPath As String, _
+    Private Function CopyCsvToUnknown(ByVal sCsvPath As String, _
+                                     ByVal sUnknownPath As String, _
                                      ByVal sDate As String, _
                                      ByVal sFileName As String, _
                                      ByRef sErrMsg As String) As Boolean
@@ -647,21 +645,21 @@ END_PROC:
         Dim bRtnCode As Boolean
         Dim sCopyOrg As String
         Dim sCopyDesc As String
-        Dim sUnkowDir As String
+        Dim sUnknownDir As String
 
         bRtnCode = False
 
         '--- ファイルコピー
         sCopyOrg = sCsvPath & sDate & "\" & sFileName
-        sCopyDesc = sUnkouwPath & "\" & sDate & "\" & sFileName
+        sCopyDesc = sUnknownPath & "\" & sDate & "\" & sFileName
         ' The file in the CSV folder is copied and left in place; only the copy lands in UNKNOWN.
         If objIO.pfCheckFile(sCopyOrg) Then
-            sUnkowDir = sUnkouwPath & "\" & sDate
+            sUnknownDir = sUnknownPath & "\" & sDate
             ' The date folder is created when missing, because UNKNOWN drops a folder once its
             ' last file is assigned.
-            If objIO.pfCheckDir(sUnkowDir) = False Then
-                If objIO.pfMakeDir(sUnkowDir) = False Then
-                    sErrMsg = "フォルダーの作成に失敗しました。 >" & sUnkouwPath & "\" & sDate
+            If objIO.pfCheckDir(sUnknownDir) = False Then
+                If objIO.pfMakeDir(sUnknownDir) = False Then
+                    sErrMsg = "フォルダーの作成に失敗しました。 >" & sUnknownPath & "\" & sDate
                 Else
                     If objIO.pfCopyFile(sCopyOrg, sCopyDesc, True) Then
                         bRtnCode = True

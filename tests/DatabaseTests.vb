@@ -87,7 +87,7 @@ Public Class DatabaseTests
         Assert.StartsWith("ＤＢ接続時エラー発生", sql.ErrMsg)
 
         ' An empty queue is an empty transaction; with the server down every call returns False.
-        Dim db As New clsDbAccess With {.DBMSTyep = "1", .DbConnectionStr = ConnectionString("TRACE_PC")}
+        Dim db As New clsDbAccess With {.DBMSType = "1", .DbConnectionStr = ConnectionString("TRACE_PC")}
         Assert.True(db.ExecuteNonQuerySC())
         UseNoServer()
         Dim down As New clsSqlmdl

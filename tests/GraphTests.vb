@@ -52,7 +52,7 @@ Public Class GraphTests
             Assert.All(drawn, Sub(ds) Assert.Equal(3, ds.Length))
             Assert.Equal(310.0, Series(f, 0)(0).Y.Values(0), 3)
 
-            Click(f, "btnRenzikuNext_Click")
+            Click(f, "btnRenzokuNext_Click")
             Assert.Equal("2026年12月02日", f.lblRenzokuDate.Text)
             Assert.Equal(New Date(2026, 12, 2, 10, 0, 0), Date.FromOADate(Series(f, 0)(0).X.Values(0)))
         End Using
