@@ -49,7 +49,7 @@ Public Class clsDbAccess
         GetDataSet = False
         Try
             Select Case DBMSType
-                Case 0  'Access
+                Case P_DBMS_TYPE_ACCESS
                     poOleDa = Nothing
                     ' The adapter opens and closes its own connection around Fill, so no
                     ' connection is left open here.
@@ -58,7 +58,7 @@ Public Class clsDbAccess
                     ' calls are not kept.
                     aoDataSet = New System.Data.DataSet
                     poOleDa.Fill(aoDataSet)
-                Case 1  'MSSQL
+                Case P_DBMS_TYPE_MSSQL
                     poSCCon = Nothing
                     poSCDa = New System.Data.SqlClient.SqlDataAdapter(asSQL, DbConnectionStr)
                     aoDataSet = New System.Data.DataSet
@@ -253,7 +253,7 @@ Public Class clsDbAccess
     Public Function ErrLog(ByVal sConStr As String, ByVal sID As String, ByVal sErr As String)
         ' Overwrites DBMSType and DbConnectionStr on this instance, so later calls on it use SQL
         ' Server and sConStr.
-        DBMSType = 1
+        DBMSType = P_DBMS_TYPE_MSSQL
         DbConnectionStr = sConStr
         Dim ssql As String = "INSERT INTO ErrLog VALUES( "
         ' Doubling single quotes keeps the ID and message inside their string literals. With no

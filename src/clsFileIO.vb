@@ -299,21 +299,21 @@ Public Class clsFileIO
 
                         Select Case sType
                             Case "VA"
-                                ' VA, VV and AA rows get 13 slots (0 to 12) and P1 and P2 rows 17;
-                                ' value column n1 goes to slot n1 - 1.
-                                ReDim csvData.tData(n - 6).fData(12)
+                                ' Each row gets one slot past its kind's column count; value column n1
+                                ' goes to slot n1 - 1.
+                                ReDim csvData.tData(n - 6).fData(P_ColumVA)
 
                             Case "VV"
-                                ReDim csvData.tData(n - 6).fData(12)
+                                ReDim csvData.tData(n - 6).fData(P_ColumVV)
 
                             Case "AA"
-                                ReDim csvData.tData(n - 6).fData(12)
+                                ReDim csvData.tData(n - 6).fData(P_ColumAA)
 
                             Case "P1"
-                                ReDim csvData.tData(n - 6).fData(16)
+                                ReDim csvData.tData(n - 6).fData(P_ColumP1)
 
                             Case "P2"
-                                ReDim csvData.tData(n - 6).fData(16)
+                                ReDim csvData.tData(n - 6).fData(P_ColumP2)
                         End Select
 
                         ' Only the first data row's time is kept, so every later row with a blank

@@ -17,12 +17,12 @@ Public Class clsSqlmdl
         clsDBO = New clsDbAccess
         ' Attaches the .mdf file at this path to the local SQLEXPRESS instance and logs in as the
         ' Windows account running the program.
-        clsDBO.DbConnectionStr = "Data Source=.\SQLEXPRESS;AttachDbFilename=C:\TRACE_PC\MSSQL\TRACE_PC.mdf;Initial Catalog=TRACE_PC;Integrated Security=True"
+        clsDBO.DbConnectionStr = P_DBMS_CONNECTION_STRING
         ' TRACE_PC_CONNECTION, when set, replaces the fixed string (a SQL login on another server).
         If Environment.GetEnvironmentVariable("TRACE_PC_CONNECTION") <> "" Then
             clsDBO.DbConnectionStr = Environment.GetEnvironmentVariable("TRACE_PC_CONNECTION")
         End If
-        clsDBO.DBMSType = 1
+        clsDBO.DBMSType = P_DBMS_TYPE_MSSQL
     End Sub
 
     'SQL文字列リテラル用のエスケープ

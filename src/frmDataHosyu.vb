@@ -376,7 +376,7 @@ End_Proc:
 
         ' Returned entries are full paths starting with data_path. The next loop keeps the eight
         ' characters after it.
-        If fio.pfGetDirs(data_path, "????????", DirName) Then
+        If fio.pfGetDirs(data_path, P_CSV_DIRPTN, DirName) Then
             '名称取得
 
             '基準パス以降の名称を取得
@@ -392,13 +392,13 @@ End_Proc:
             For idx = 0 To DirName.Length - 1
 
                 search_kanri = data_path & DirName(idx) & "\"
-                If fio.pfGetFiles(search_kanri, "????????.CSV", Sokutei) Then
+                If fio.pfGetFiles(search_kanri, P_CSV_SERCHPTN, Sokutei) Then
                     '日付フォルダからファイルを取得
                     nCnt = 0
                     For i = 0 To Sokutei.Length - 1
                         ' Keeps only names of exactly 12 characters after the folder path (eight
                         ' plus ".CSV"), which the Substring calls below rely on.
-                        If Sokutei(i).Length = search_kanri.Length + 12 Then
+                        If Sokutei(i).Length = search_kanri.Length + P_CSV_LENGTH Then
                             ' Ken is reused for every folder and only grows; only its first nCnt
                             ' entries belong to this folder.
                             ReDim Preserve Ken(nCnt)
@@ -407,7 +407,7 @@ End_Proc:
                         End If
                     Next
                     For j = 0 To nCnt - 1
-                        Ken(j) = Ken(j).Substring(search_kanri.Length, 12)
+                        Ken(j) = Ken(j).Substring(search_kanri.Length, P_CSV_LENGTH)
                     Next
                     For j = 0 To nCnt - 1
                         dgvRow = New DataGridViewRow
@@ -675,7 +675,7 @@ Err_End:
                 pathname = sUnknownPath & "\" & sDir
                 ' Only names matching the pattern are counted when deciding whether to remove the
                 ' folder.
-                If fio.pfGetFiles(pathname, "????????.CSV", filenames) Then
+                If fio.pfGetFiles(pathname, P_CSV_SERCHPTN, filenames) Then
                     If filenames.Length < 1 Then
                         '残っていない => フォルダを削除する
                         If Not fio.pfDeleteDir(pathname) Then
@@ -770,7 +770,7 @@ Err_End:
             Dim SrcCSVPath As String
             SystemPath = Application.StartupPath & "\..\"
 
-            SrcCSVPath = SystemPath & "CSV\"
+            SrcCSVPath = SystemPath & P_CSV_SAVE_DIR
 
             If Not fio.pfCopyDir(SrcCSVPath, BackupPath & "\" & txtBackupFile.Text & "_CSV\") Then
                 Call MsgOut(lblBackupMsg, "ERR", "ＣＳＶデータの保存に失敗しました。")
@@ -778,7 +778,7 @@ Err_End:
             End If
 
             Dim SrcUnknownPath As String
-            SrcUnknownPath = SystemPath & "UNKNOWN"
+            SrcUnknownPath = SystemPath & P_CSV_UNKNOWN_DIR
 
             If Not fio.pfCopyDir(SrcUnknownPath, BackupPath & "\" & txtBackupFile.Text & "_UNKNOWN") Then
                 Call MsgOut(lblBackupMsg, "ERR", "ＵＮＫＮＯＷＮデータの保存に失敗しました。")
@@ -845,7 +845,7 @@ Err_End:
             '測定データをデーターベースより復元
             If chkCopyCSV.Checked = False Then
                 'ＣＳＶデータの復元チェック
-                srcPath = systemPath & "CSV\"
+                srcPath = systemPath & P_CSV_SAVE_DIR
                 ' Drops the last four characters (".bak") and adds "_CSV\", so "...\name.bak" maps
                 ' to "...\name_CSV\", the folder the backup tab created next to the file.
                 destPath = lblRestoreFile.Text.Trim.Substring(0, lblRestoreFile.Text.Trim.Length - 4) & "_CSV\"
@@ -854,7 +854,7 @@ Err_End:
                     GoTo Err_End
                 End If
 
-                srcPath = systemPath & "UNKNOWN"
+                srcPath = systemPath & P_CSV_UNKNOWN_DIR
                 destPath = lblRestoreFile.Text.Trim.Substring(0, lblRestoreFile.Text.Trim.Length - 4) & "_UNKNOWN"
                 If Not fio.pfCheckDir(destPath) Then
                     Call MsgOut(lblRestoreMsg, "ERR", "未登録データのバックアップが存在しない為、「測定データをデーターベースより復元」をチェックして下さい。")
@@ -881,7 +881,7 @@ Err_End:
                 ' The BACKUP folder holds one safety copy of the current data. An existing folder
                 ' is deleted, then the folder is made, so each restore keeps only the copy from the
                 ' latest run.
-                TmpFullPath = systemPath & "BACKUP"
+                TmpFullPath = systemPath & P_DATA_BACKUP_DIR
                 If fio.pfCheckDir(TmpFullPath) Then
                     If Not fio.pfDeleteDir(TmpFullPath) Then
                         Call MsgOut(lblRestoreMsg, "ERR", "バックアップフォルダの削除に失敗しました。")
@@ -894,7 +894,7 @@ Err_End:
                 End If
 
                 'ＣＳＶフォルダをＢＡＣＫＵＰへ移動
-                srcPath = systemPath & "CSV\"
+                srcPath = systemPath & P_CSV_SAVE_DIR
                 If Not fio.pfCheckDir(srcPath) Then
                     If Not fio.pfMakeDir(srcPath) Then
                         Call MsgOut(lblRestoreMsg, "ERR", "ＣＳＶフォルダ作成に失敗しました。")
@@ -905,20 +905,20 @@ Err_End:
                 ' The safety copy is named from BackupDefault, and the rollback paths use the same
                 ' name to move the folders back. The name must not change between the move and a
                 ' rollback.
-                If Not fio.fpMoveDir(systemPath & "CSV\", systemPath & "BACKUP\" & BackupDefault & "_CSV\") Then
+                If Not fio.fpMoveDir(systemPath & P_CSV_SAVE_DIR, systemPath & "BACKUP\" & BackupDefault & "_CSV\") Then
                     Call MsgOut(lblRestoreMsg, "ERR", "ＣＳＶファイルの移動に失敗しました。")
                     GoTo Restore_ERR
                 End If
 
                 'ＵＮＫＮＯＷＮフォルダをＢＡＣＫＵＰへ移動
-                srcPath = systemPath & "UNKNOWN"
+                srcPath = systemPath & P_CSV_UNKNOWN_DIR
                 If Not fio.pfCheckDir(srcPath) Then
                     If Not fio.pfMakeDir(srcPath) Then
                         Call MsgOut(lblRestoreMsg, "ERR", "ＵＮＫＮＯＷＮフォルダ作成に失敗しました。")
                         GoTo Err_End
                     End If
                 End If
-                If Not fio.fpMoveDir(systemPath & "UNKNOWN", systemPath & "BACKUP\" & BackupDefault & "_UNKNOWN") Then
+                If Not fio.fpMoveDir(systemPath & P_CSV_UNKNOWN_DIR, systemPath & "BACKUP\" & BackupDefault & "_UNKNOWN") Then
                     Call MsgOut(lblRestoreMsg, "ERR", "未登録ファイルの移動に失敗しました。")
                     GoTo Restore_ERR
                 End If
@@ -942,12 +942,12 @@ Err_End:
             If Not DBRestoreMsSql(backupfile) Then
                 If rdoRestore.Checked Then
                     '退避したＣＳＶフォルダを戻す
-                    If Not fio.fpMoveDir(systemPath & "BACKUP\" & BackupDefault & "_CSV\", systemPath & "CSV\") Then
+                    If Not fio.fpMoveDir(systemPath & "BACKUP\" & BackupDefault & "_CSV\", systemPath & P_CSV_SAVE_DIR) Then
                         Call MsgOut(lblRestoreMsg, "ERR", "ＣＳＶファイルの移動に失敗しました。")
                     End If
 
                     '退避したＵＮＫＮＯＷＮフォルダを戻す
-                    If Not fio.fpMoveDir(systemPath & "BACKUP\" & BackupDefault & "_UNKNOWN", systemPath & "UNKNOWN") Then
+                    If Not fio.fpMoveDir(systemPath & "BACKUP\" & BackupDefault & "_UNKNOWN", systemPath & P_CSV_UNKNOWN_DIR) Then
                         Call MsgOut(lblRestoreMsg, "ERR", "未登録ファイルの移動に失敗しました。")
                     End If
                     GoTo Err_End
@@ -959,7 +959,7 @@ Err_End:
             If rdoRestore.Checked Then
                 'ＣＳＶファイルデータのコピー
                 If chkCopyCSV.Checked = False Then
-                    srcPath = systemPath & "CSV\"
+                    srcPath = systemPath & P_CSV_SAVE_DIR
                     destPath = lblRestoreFile.Text.Trim.Substring(0, lblRestoreFile.Text.Trim.Length - 4) & "_CSV\"
                     ' pfCopyDir takes the source first, as in the backup tab. Here destPath is the
                     ' saved backup folder and srcPath is the live CSV folder that receives the
@@ -969,7 +969,7 @@ Err_End:
                         GoTo Err_End
                     End If
 
-                    srcPath = systemPath & "UNKNOWN"
+                    srcPath = systemPath & P_CSV_UNKNOWN_DIR
                     destPath = lblRestoreFile.Text.Trim.Substring(0, lblRestoreFile.Text.Trim.Length - 4) & "_UNKNOWN"
                     If Not fio.pfCopyDir(destPath, srcPath) Then
                         Call MsgOut(lblRestoreMsg, "ERR", "ＣＳＶデータの保存に失敗しました。")
@@ -977,11 +977,11 @@ Err_End:
                     End If
                 Else
                     'データベースより復元
-                    If Not FukugenCSV(systemPath & "CSV\", ErrMsg) Then
+                    If Not FukugenCSV(systemPath & P_CSV_SAVE_DIR, ErrMsg) Then
                         Call MsgOut(lblRestoreMsg, "ERR", "測定データの展開に失敗しました。" & ErrMsg)
                         GoTo Err_End
                     End If
-                    If Not fio.pfMakeDir(systemPath & "UNKNOWN") Then
+                    If Not fio.pfMakeDir(systemPath & P_CSV_UNKNOWN_DIR) Then
                         Call MsgOut(lblRestoreMsg, "ERR", "未登録フォルダの作成に失敗しました。")
                         GoTo Err_End
                     End If
@@ -989,20 +989,20 @@ Err_End:
 
             Else
                 'ＣＳＶフォルダ
-                If Not fio.pfDeleteDir(systemPath & "CSV\") Then
+                If Not fio.pfDeleteDir(systemPath & P_CSV_SAVE_DIR) Then
                     Call MsgOut(lblRestoreMsg, "ERR", "ＣＳＶフォルダの削除に失敗しました。")
                     GoTo Err_End
                 End If
-                If Not fio.pfMakeDir(systemPath & "CSV\") Then
+                If Not fio.pfMakeDir(systemPath & P_CSV_SAVE_DIR) Then
                     Call MsgOut(lblRestoreMsg, "ERR", "ＣＳＶフォルダの作成に失敗しました。")
                     GoTo Err_End
                 End If
                 'ＵＮＫＮＯＷＮフォルダ
-                If Not fio.pfDeleteDir(systemPath & "UNKNOWN") Then
+                If Not fio.pfDeleteDir(systemPath & P_CSV_UNKNOWN_DIR) Then
                     Call MsgOut(lblRestoreMsg, "ERR", "未登録フォルダの削除に失敗しました。")
                     GoTo Err_End
                 End If
-                If Not fio.pfMakeDir(systemPath & "UNKNOWN") Then
+                If Not fio.pfMakeDir(systemPath & P_CSV_UNKNOWN_DIR) Then
                     Call MsgOut(lblRestoreMsg, "ERR", "未登録フォルダの作成に失敗しました。")
                     GoTo Err_End
                 End If
@@ -1015,11 +1015,11 @@ FukugenNext:
 ' Reached only by GoTo from the steps above; the success path jumps past it.
 Restore_ERR:
             '上記処理中のエラー時、退避したファイルを復元
-            If Not fio.fpMoveDir(systemPath & "BACKUP\" & BackupDefault & "_CSV\", systemPath & "CSV\") Then
+            If Not fio.fpMoveDir(systemPath & "BACKUP\" & BackupDefault & "_CSV\", systemPath & P_CSV_SAVE_DIR) Then
                 Call MsgOut(lblRestoreMsg, "ERR", "ＣＳＶファイルの移動に失敗しました。")
             End If
 
-            If Not fio.fpMoveDir(systemPath & "BACKUP\" & BackupDefault & "_UNKNOWN", systemPath & "UNKNOWN") Then
+            If Not fio.fpMoveDir(systemPath & "BACKUP\" & BackupDefault & "_UNKNOWN", systemPath & P_CSV_UNKNOWN_DIR) Then
                 Call MsgOut(lblRestoreMsg, "ERR", "未登録ファイルの移動に失敗しました。")
             End If
         End If
@@ -1070,7 +1070,7 @@ Err_End:
 
         Try
             'インスタンス指定
-            server.ConnectionContext.ServerInstance = ".\SQLEXPRESS"
+            server.ConnectionContext.ServerInstance = DB_ServerInstanceName
             'ログイン情報 :: SQL Serverへの接続認証をWindows標準にする
             server.ConnectionContext.LoginSecure = True
 
@@ -1078,7 +1078,7 @@ Err_End:
             '動作そのもの->「データベース」を指定
             bkp.Action = Microsoft.SqlServer.Management.Smo.BackupActionType.Database '完全バックアップの場合
             'バックアップするデータベース
-            bkp.Database = "TRACE_PC"
+            bkp.Database = DB_DataBaseName
             '差分バックアップの場合 true にする
             bkp.Incremental = False
             '既存のバックアップメディアに上書きする場合 true にする
@@ -1129,7 +1129,7 @@ Err_End:
 
         Try
             'インスタンス指定
-            server.ConnectionContext.ServerInstance = ".\SQLEXPRESS"
+            server.ConnectionContext.ServerInstance = DB_ServerInstanceName
             'ログイン情報 :: SQL Serverへの接続認証をWindows標準にする
             server.ConnectionContext.LoginSecure = True
 
@@ -1151,14 +1151,14 @@ Err_End:
             End If
 
             Dim DbName As String
-            DbName = "TRACE_PC"
+            DbName = DB_DataBaseName
 
             ' Logical names must match those recorded in the backup file, or SQL Server rejects
             ' the restore. The data and log files are always placed at these fixed paths.
-            rf.LogicalFileName = "TRACE_PC"                                  ' ファイル名を定義する
-            rf.PhysicalFileName = "C:\TRACE_PC\MSSQL\TRACE_PC.mdf"           ' ファイルのパスを定義する
-            rf_log.LogicalFileName = "TRACE_PC_log"                          ' ログを定義する
-            rf_log.PhysicalFileName = "C:\TRACE_PC\MSSQL\TRACE_PC.ldf"       ' ログを定義する
+            rf.LogicalFileName = DB_LogicalFileName_Mdf                                  ' ファイル名を定義する
+            rf.PhysicalFileName = DB_PhysicalFileName_Mdf           ' ファイルのパスを定義する
+            rf_log.LogicalFileName = DB_LogicalFileName_Log                          ' ログを定義する
+            rf_log.PhysicalFileName = DB_PhysicalFileName_Log       ' ログを定義する
             rsr.RelocateFiles.Add(rf)                                        ' ファイルのパスを指定する
             rsr.RelocateFiles.Add(rf_log)                                    ' ログを指定する
             rsr.Action = Microsoft.SqlServer.Management.Smo.RestoreActionType.Database

@@ -71,7 +71,7 @@ Public Class frmInputCSV
 
             If getDrive.Trim <> "" Then
                 ' Folder names are appended directly to this path later, so it must end with "\".
-                txtInputPas.Text = getDrive & "LIST\"
+                txtInputPas.Text = getDrive & P_CSV_DIR
             Else
                 MsgOut(lblMsg, "ERR", "ドライブ未選択")
                 newfrm.Dispose()
@@ -136,7 +136,7 @@ Public Class frmInputCSV
 
 
         '日付ディレクトリリスト取得
-        If cFile.pfGetDirs(txtInputPas.Text, "????????", sTempDirs) = True Then
+        If cFile.pfGetDirs(txtInputPas.Text, P_CSV_DIRPTN, sTempDirs) = True Then
 
             For i = 0 To sTempDirs.Length - 1
                 ' pfGetDirs returns full paths starting with the list path, so cutting that prefix
@@ -156,13 +156,13 @@ Public Class frmInputCSV
                 sTempSubDirs = txtInputPas.Text & sTempDirs(j) & "\"
 
 
-                If cFile.pfGetFiles(sTempSubDirs, "????????.CSV", sTempFiles) = True Then
+                If cFile.pfGetFiles(sTempSubDirs, P_CSV_SERCHPTN, sTempFiles) = True Then
                     ikind = 0
 
                     For i = 0 To sTempFiles.Length - 1
                         ' Only names of exactly 12 characters (8 plus ".CSV") are kept, so the
                         ' fixed Substring positions below stay in range.
-                        If sTempFiles(i).Length = sTempSubDirs.Length + 12 Then
+                        If sTempFiles(i).Length = sTempSubDirs.Length + P_CSV_LENGTH Then
                             ' sTempFile is reused for every date folder and only grows; ikind
                             ' counts this folder's entries, so leftovers from an earlier folder
                             ' past ikind are never read.
@@ -175,7 +175,7 @@ Public Class frmInputCSV
                     For i = 0 To ikind - 1
                         ' Strips the folder path, leaving a name like "0930kk01.CSV": time 09:30,
                         ' kind "kk", sequence number "01".
-                        sTempFile(i) = sTempFile(i).Substring(sTempSubDirs.Length, 12)
+                        sTempFile(i) = sTempFile(i).Substring(sTempSubDirs.Length, P_CSV_LENGTH)
                     Next
 
 
@@ -299,8 +299,8 @@ Public Class frmInputCSV
             If GridIchiran(1, i).Value = True Then
                 sInPath = txtInputPas.Text & GridIchiran(2, i).Value & "\"
                 ' The store sits beside the program folder: StartupPath\..\CSV\<date folder>\.
-                sOutPath = Application.StartupPath & "\..\" & "CSV\" & GridIchiran(2, i).Value & "\"
-                sUnknownOutpath = Application.StartupPath & "\..\" & "UNKNOWN" & "\" & GridIchiran(2, i).Value & "\"
+                sOutPath = Application.StartupPath & "\..\" & P_CSV_SAVE_DIR & GridIchiran(2, i).Value & "\"
+                sUnknownOutpath = Application.StartupPath & "\..\" & P_CSV_UNKNOWN_DIR & "\" & GridIchiran(2, i).Value & "\"
 
 
                 sDir = GridIchiran(2, i).Value

@@ -240,7 +240,7 @@ Exit_Sub:
         sCsvPath = Application.StartupPath & "\..\CSV\"
         ' The drive text is joined on directly, so it must end with a separator: "E:\" gives
         ' "E:\LIST\".
-        sSDCardPath = txtCardPas.Text & "LIST\"
+        sSDCardPath = txtCardPas.Text & P_CSV_DIR
         For iRow = 0 To Me.GridIchiran.RowCount - 1
             If CObj(Me.GridIchiran.Item(1, iRow).Value) = True Then
                 iCnt += 1

@@ -259,7 +259,7 @@ END_PROC:
         Me.GridIchiran.Rows.Clear()
 
         ' When no folder list is returned, the grid stays empty and no message is shown.
-        If objIO.pfGetDirs(sCsvUnknownPath, "????????", sCsvDir) Then
+        If objIO.pfGetDirs(sCsvUnknownPath, P_CSV_DIRPTN, sCsvDir) Then
             For i = 0 To sCsvDir.Length - 1
                 ' This relies on every returned entry starting with sCsvUnknownPath. A shorter
                 ' entry makes Substring throw.
@@ -273,12 +273,12 @@ END_PROC:
             For j = 0 To sCsvDir.Length - 1
                 sCsvPath = sCsvUnknownPath & sCsvDir(j) & "\"
 
-                If objIO.pfGetFiles(sCsvPath, "????????.CSV", sFdtFile) Then
+                If objIO.pfGetFiles(sCsvPath, P_CSV_SERCHPTN, sFdtFile) Then
                     iRows = 0
                     For i = 0 To sFdtFile.Length - 1
                         ' Keeps only names exactly 12 characters long (8 + ".CSV"), so the
                         ' fixed-position Substring calls below cannot run past the end.
-                        If sFdtFile(i).Length = (sCsvPath.Length + 12) Then
+                        If sFdtFile(i).Length = (sCsvPath.Length + P_CSV_LENGTH) Then
                             ' sCsvFile is reused across folders and never shrunk. Only the first
                             ' iRows entries belong to this folder, and every loop below stops at
                             ' iRows.
@@ -291,7 +291,7 @@ END_PROC:
                     For i = 0 To iRows - 1
                         ' Leaves the bare 12-character name. For example, "0930xx07.CSV" gives
                         ' time 09:30, kind "xx" and serial "07".
-                        sCsvFile(i) = sCsvFile(i).Substring(sCsvPath.Length, 12)
+                        sCsvFile(i) = sCsvFile(i).Substring(sCsvPath.Length, P_CSV_LENGTH)
                     Next
 
                     '--- 行の挿入
@@ -603,7 +603,7 @@ END_PROC:
                 sCsvDir = sUnknownPath & "\" & sDir
                 ' Once no CSV remains, the date folder is removed so the listing shows no empty
                 ' folder.
-                If objIO.pfGetFiles(sCsvDir, "????????.CSV", sCsvFile) Then
+                If objIO.pfGetFiles(sCsvDir, P_CSV_SERCHPTN, sCsvFile) Then
                     If sCsvFile.Length < 1 Then
                         If objIO.pfDeleteDir(sCsvDir) = False Then
                             sErrMsg = "未登録データのフォルダ削除に失敗しました。 >" & sCsvDir
