@@ -40,7 +40,7 @@ Public Class clsDefine
     'DBMSの定数
     Public Const P_DBMS_TYPE_ACCESS As Integer = 0
     ''' <summary>
-    ''' These values are the Case labels in clsDbAccess.GetDataSet; ErrLog always sets 1.
+    ''' These values are the Case labels in clsDbAccess.GetDataSet; ErrLog always sets P_DBMS_TYPE_MSSQL.
     ''' </summary>
     Public Const P_DBMS_TYPE_MSSQL As Integer = 1
     '----------------------------------

@@ -382,9 +382,9 @@ Public Class clsGraph
 
         For i = 0 To csvData.iDtCnt - 1
             'X軸の最小値（電圧）
-            dMin_X = Math.Min(dMin_X, CType(csvData.tData(i).fData(nIndex + 1), Double))
+            dMin_X = Math.Min(dMin_X, csvData.tData(i).fData(nIndex + 1))
             'X軸の最大値（電圧）
-            dMax_X = Math.Max(dMax_X, CType(csvData.tData(i).fData(nIndex + 1), Double))
+            dMax_X = Math.Max(dMax_X, csvData.tData(i).fData(nIndex + 1))
 
             ReDim Preserve xData(i)
             xData(i) = csvData.tData(i).fData(nIndex + 1)
@@ -415,9 +415,9 @@ Public Class clsGraph
 
         For i = 0 To csvData.iDtCnt - 1
             'X軸の最小値（電圧）
-            dMin_X = Math.Min(dMin_X, CType(csvData.tData(i).fData(nIndex + 1), Double))
+            dMin_X = Math.Min(dMin_X, csvData.tData(i).fData(nIndex + 1))
             'X軸の最大値（電圧）
-            dMax_X = Math.Max(dMax_X, CType(csvData.tData(i).fData(nIndex + 1), Double))
+            dMax_X = Math.Max(dMax_X, csvData.tData(i).fData(nIndex + 1))
 
             ReDim Preserve xData(i)
             xData(i) = csvData.tData(i).fData(nIndex + 1)
@@ -836,8 +836,8 @@ Public Class clsGraph
         For i = 0 To 3
             'RT1短絡、負荷、RT2短絡、負荷・・・・RTn
             If csvData.tData(0).fData(i * 4 + 2) >= 0 Then
-                dMax_RT = Math.Max(dMax_RT, CType(csvData.tData(0).fData(i * 4 + 2), Double))
-                dMin_RT = Math.Min(dMin_RT, CType(csvData.tData(0).fData(i * 4 + 2), Double))
+                dMax_RT = Math.Max(dMax_RT, csvData.tData(0).fData(i * 4 + 2))
+                dMin_RT = Math.Min(dMin_RT, csvData.tData(0).fData(i * 4 + 2))
             End If
         Next
         ' If every value is negative, the maximum stays 0 and the result is 0. A zero minimum also

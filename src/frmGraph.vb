@@ -45,10 +45,6 @@ Partial Class frmGraph
     Friend WithEvents Col1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Col2 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
-    ''' <summary>
-    ''' This non-ASCII identifier is legal in Visual Basic. Code that refers to the column must use
-    ''' exactly this name.
-    ''' </summary>
     Friend WithEvents 種別 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column15 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -251,7 +251,7 @@ END_PROC:
         Dim k As Integer
         Dim m As Integer
 
-        ' The trailing backslash matters: the strip at 530 removes exactly this many characters,
+        ' The trailing backslash matters: the Substring below removes exactly this many characters,
         ' leaving the 8-character folder name.
         sCsvUnknownPath = Application.StartupPath & "\..\UNKNOWN\"
 
