@@ -303,16 +303,16 @@ Public Class frmMaintenance
         End If
 
         '   パネル型式の詳細情報をセット
-        If tblPanel(idx).fTanraku >= 0 Then
+        If tblPanel(idx).fTanraku <> -1 Then
             txtTanrakuKok.Text = CStr(tblPanel(idx).fTanraku)
         End If
-        If tblPanel(idx).fKaihou >= 0 Then
+        If tblPanel(idx).fKaihou <> -1 Then
             txtKaihouKok.Text = CStr(tblPanel(idx).fKaihou)
         End If
-        If tblPanel(idx).fTyokuretu >= 0 Then
+        If tblPanel(idx).fTyokuretu <> -1 Then
             txtTyokuretuKok.Text = CStr(tblPanel(idx).fTyokuretu)
         End If
-        If tblPanel(idx).fKyokusen >= 0 Then
+        If tblPanel(idx).fKyokusen <> -1 Then
             txtKyokusenKok.Text = CStr(tblPanel(idx).fKyokusen)
         End If
 
@@ -1443,16 +1443,16 @@ Public Class frmMaintenance
             Exit Sub
         End If
 
-        If tblPanelKata(idx).fTanraku >= 0 Then
+        If tblPanelKata(idx).fTanraku <> -1 Then
             txtTanraku.Text = CStr(tblPanelKata(idx).fTanraku)
         End If
-        If tblPanelKata(idx).fKaihou >= 0 Then
+        If tblPanelKata(idx).fKaihou <> -1 Then
             txtKaihou.Text = CStr(tblPanelKata(idx).fKaihou)
         End If
-        If tblPanelKata(idx).fTyokuretu >= 0 Then
+        If tblPanelKata(idx).fTyokuretu <> -1 Then
             txtTyokuretu.Text = CStr(tblPanelKata(idx).fTyokuretu)
         End If
-        If tblPanelKata(idx).fKyokusen >= 0 Then
+        If tblPanelKata(idx).fKyokusen <> -1 Then
             txtKyokusen.Text = CStr(tblPanelKata(idx).fKyokusen)
         End If
 
