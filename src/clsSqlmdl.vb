@@ -713,25 +713,25 @@ Err_Exit:
                     With tPanelInf(iCount)
                         .sPanelKata = dsResult.Tables(0).Rows(Lp).Item("パネル形式")
                         .sPanelMaker = dsResult.Tables(0).Rows(Lp).Item("パネルメーカーコード")
-                        ' A NULL electrical value becomes -1, so callers must read -1 as "not set"
-                        ' rather than as a measured value.
+                        ' A NULL electrical value becomes Single.NaN, so callers can tell "not set"
+                        ' from any measured value, -1 included.
                         If IsDBNull(dsResult.Tables(0).Rows(Lp).Item("短絡電流")) Then
-                            .fTanraku = -1
+                            .fTanraku = Single.NaN
                         Else
                             .fTanraku = dsResult.Tables(0).Rows(Lp).Item("短絡電流")
                         End If
                         If IsDBNull(dsResult.Tables(0).Rows(Lp).Item("開放電圧")) Then
-                            .fKaihou = -1
+                            .fKaihou = Single.NaN
                         Else
                             .fKaihou = dsResult.Tables(0).Rows(Lp).Item("開放電圧")
                         End If
                         If IsDBNull(dsResult.Tables(0).Rows(Lp).Item("直列抵抗")) Then
-                            .fTyokuretu = -1
+                            .fTyokuretu = Single.NaN
                         Else
                             .fTyokuretu = dsResult.Tables(0).Rows(Lp).Item("直列抵抗")
                         End If
                         If IsDBNull(dsResult.Tables(0).Rows(Lp).Item("曲線因子")) Then
-                            .fKyokusen = -1
+                            .fKyokusen = Single.NaN
                         Else
                             .fKyokusen = dsResult.Tables(0).Rows(Lp).Item("曲線因子")
                         End If
@@ -771,7 +771,7 @@ Err_Exit:
             If dsResult.Tables(0).Rows.Count >= 1 Then
                 tPanelInf.sPanelKata = dsResult.Tables(0).Rows(0).Item("パネル形式")
                 tPanelInf.sPanelMaker = dsResult.Tables(0).Rows(0).Item("パネルメーカーコード")
-                ' A NULL value becomes -1 here too, the same rule as in GetPanelInf.
+                ' A NULL value becomes -1 here (GetPanelInf uses Single.NaN instead).
                 If IsDBNull(dsResult.Tables(0).Rows(0).Item("短絡電流")) Then
                     tPanelInf.fTanraku = -1
                 Else

@@ -303,16 +303,16 @@ Public Class frmMaintenance
         End If
 
         '   パネル型式の詳細情報をセット
-        If tblPanel(idx).fTanraku <> -1 Then
+        If Not Single.IsNaN(tblPanel(idx).fTanraku) Then
             txtTanrakuKok.Text = CStr(tblPanel(idx).fTanraku)
         End If
-        If tblPanel(idx).fKaihou <> -1 Then
+        If Not Single.IsNaN(tblPanel(idx).fKaihou) Then
             txtKaihouKok.Text = CStr(tblPanel(idx).fKaihou)
         End If
-        If tblPanel(idx).fTyokuretu <> -1 Then
+        If Not Single.IsNaN(tblPanel(idx).fTyokuretu) Then
             txtTyokuretuKok.Text = CStr(tblPanel(idx).fTyokuretu)
         End If
-        If tblPanel(idx).fKyokusen <> -1 Then
+        If Not Single.IsNaN(tblPanel(idx).fKyokusen) Then
             txtKyokusenKok.Text = CStr(tblPanel(idx).fKyokusen)
         End If
 
@@ -1443,16 +1443,16 @@ Public Class frmMaintenance
             Exit Sub
         End If
 
-        If tblPanelKata(idx).fTanraku <> -1 Then
+        If Not Single.IsNaN(tblPanelKata(idx).fTanraku) Then
             txtTanraku.Text = CStr(tblPanelKata(idx).fTanraku)
         End If
-        If tblPanelKata(idx).fKaihou <> -1 Then
+        If Not Single.IsNaN(tblPanelKata(idx).fKaihou) Then
             txtKaihou.Text = CStr(tblPanelKata(idx).fKaihou)
         End If
-        If tblPanelKata(idx).fTyokuretu <> -1 Then
+        If Not Single.IsNaN(tblPanelKata(idx).fTyokuretu) Then
             txtTyokuretu.Text = CStr(tblPanelKata(idx).fTyokuretu)
         End If
-        If tblPanelKata(idx).fKyokusen <> -1 Then
+        If Not Single.IsNaN(tblPanelKata(idx).fKyokusen) Then
             txtKyokusen.Text = CStr(tblPanelKata(idx).fKyokusen)
         End If
 

@@ -13,7 +13,7 @@ Public Class MaintenanceTests
         sql.UpdatePanelMaker("0001", "A社", "")
         sql.UpdatePanelMaker("0002", "B社", "")
         sql.UpdatePanelKatasiki(New clsDefine.PANEL With {.sPanelKata = "KATA-1", .sPanelMaker = "0001", .fTanraku = 0.05, .fKaihou = 0.3, .fTyokuretu = 0.2, .fKyokusen = 0.75}, "")
-        sql.UpdatePanelKatasiki(New clsDefine.PANEL With {.sPanelKata = "KATA-2", .sPanelMaker = "0002", .fTanraku = 0.06, .fKaihou = -0.4, .fTyokuretu = 0.1, .fKyokusen = 0.8}, "")
+        sql.UpdatePanelKatasiki(New clsDefine.PANEL With {.sPanelKata = "KATA-2", .sPanelMaker = "0002", .fTanraku = 0.06, .fKaihou = -1, .fTyokuretu = 0.1, .fKyokusen = 0.8}, "")
     End Sub
 
     Private Function NewCustomerOnScreen(f As frmMaintenance) As String
@@ -149,7 +149,7 @@ Public Class MaintenanceTests
             Assert.Equal("0.9", f.txtKyokusenKok.Text)
             f.cmbKatasiki.SelectedIndex = -1
             f.cmbPanelKatasiki.SelectedIndex = 0
-            Assert.Equal("-0.4", f.txtKaihou.Text)
+            Assert.Equal("-1", f.txtKaihou.Text)
             f.cmbPanelKatasiki.SelectedIndex = -1
         End Using
     End Sub
